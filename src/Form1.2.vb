@@ -40,6 +40,7 @@ Partial Public Class Form1
             ' Timer.Interval rejects values below 1, so a saved PooferSpin of 0 throws here during
             ' load.
             TimerCancelESPMail.Interval = PooferSpin
+            lblTimer.Enabled = (My.Settings.TimerEnabled = "Yes")
             Form3.ComboBoxTimerEnabled.Text = My.Settings.TimerEnabled
             Form3.ComboBoxAlwaysOnTop.Text = My.Settings.AlwaysOnTop
             Form3.ComboBoxAutoCountdown.Text = My.Settings.AutoCountEnabled

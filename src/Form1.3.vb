@@ -9,16 +9,25 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' VBByRefStr passes the string by reference so the native call can read and fill it.
+    ''' The spin cipher: Triple DES under a key hashed from SpinKey, written as Base64 so that a
+    ''' spin, a result or a line of MasterMind.rbu stays one line with no "|".
     ''' </summary>
-    <DllImport("vzdapi.dll", SetLastError:=True, ExactSpelling:=True, CallingConvention:=CallingConvention.StdCall, CharSet:=CharSet.Ansi)> _
-    Private Shared Function DapiGetText(<MarshalAs(UnmanagedType.VBByRefStr)> ByRef Buffer As String, ByVal length As Integer, ByVal Timeout As Integer) As String
+    Private Const SpinKey As String = "Master Mind Hoster"
+
+    Private Function SpinCipher() As TripleDESCryptoServiceProvider
+        SpinCipher = New TripleDESCryptoServiceProvider
+        SpinCipher.Key = New MD5CryptoServiceProvider().ComputeHash(Encoding.UTF8.GetBytes(SpinKey))
+        SpinCipher.Mode = CipherMode.ECB
     End Function
-    <DllImport("vzdapi.dll", SetLastError:=True, ExactSpelling:=True, CallingConvention:=CallingConvention.StdCall, CharSet:=CharSet.Ansi)> _
-    Private Shared Function DapiSpeak(<MarshalAs(UnmanagedType.VBByRefStr)> ByRef txt As String, ByVal Timeout As Integer) As Boolean
+
+    Public Function EncryptSpin(ByVal text As String) As String
+        Dim bytes As Byte() = Encoding.UTF8.GetBytes(text)
+        Return Convert.ToBase64String(SpinCipher().CreateEncryptor().TransformFinalBlock(bytes, 0, bytes.Length))
     End Function
-    <DllImport("vzdapi.dll", SetLastError:=True, ExactSpelling:=True, CallingConvention:=CallingConvention.StdCall, CharSet:=CharSet.Ansi)> _
-    Private Shared Function DapiESP(<MarshalAs(UnmanagedType.VBByRefStr)> ByRef Avatar As String, <MarshalAs(UnmanagedType.VBByRefStr)> ByRef txt As String, ByVal Timeout As Integer) As Boolean
+
+    Public Function DecryptSpin(ByVal text As String) As String
+        Dim bytes As Byte() = Convert.FromBase64String(text)
+        Return Encoding.UTF8.GetString(SpinCipher().CreateDecryptor().TransformFinalBlock(bytes, 0, bytes.Length))
     End Function
 
     ''' <summary>

@@ -7,9 +7,6 @@ Imports System.Runtime.InteropServices
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    'Added this DLL so you can call the function                          ***DLL Required***
-    Private Declare Function DapiSpeak Lib "vzdapi.dll" (ByVal txt As String, ByVal Timeout As Integer) As Boolean
-
 #Region "Sort Top declarations for form1"
 #End Region
 

@@ -7,8 +7,6 @@ Imports System.Runtime.InteropServices
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Declare Function DapiSpeak Lib "vzdapi.dll" (ByRef txt As String, ByVal Timeout As Integer) As Boolean
-
     ''' <summary>
     ''' Reads the top-ranked players aloud, then the DP list. The DP list is read even when the top
     ''' list ends early on an error, but not when the roster is empty.

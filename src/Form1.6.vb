@@ -6,9 +6,6 @@ Imports System.Threading
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Declare Function DapiSpeak Lib "vzdapi.dll" (<MarshalAs(UnmanagedType.VBByRefStr)> ByRef txt As String, ByVal Timeout As Integer) As Boolean
-    Private Declare Function DapiESP Lib "vzdapi.dll" (<MarshalAs(UnmanagedType.VBByRefStr)> ByRef Avatar As String, <MarshalAs(UnmanagedType.VBByRefStr)> ByRef txt As String, ByVal Timeout As Integer) As Boolean
-
     'Home Players Tab
     Private Sub btnListScores_MouseClick(sender As Object, e As MouseEventArgs) Handles btnListScores.MouseClick
         TalkDelay = My.Settings.TalkDelay

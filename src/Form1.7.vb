@@ -255,7 +255,7 @@ Partial Public Class Form1
                 If Title = "Cancel" Then
                     SendMessage(WinHandle, WM_LBUTTONDOWN, IntPtr.Zero, Nothing)
                     SendMessage(WinHandle, WM_LBUTTONUP, IntPtr.Zero, Nothing)
-                    SendMessage(WinHandle, &HF3, 1, Nothing)
+                    SendMessage(WinHandle, &HF3, 1, 0)
                     PostMessage(WinHandle, WM_LBUTTONDOWN, 0, (1 << 16) + 1)
                     PostMessage(WinHandle, WM_LBUTTONUP, 0, (1 << 16) + 1)
                     TimerCancelESPMail.Enabled = False
@@ -268,7 +268,7 @@ Partial Public Class Form1
     Public Function GetWindows(ByVal ParentWindowHandle As IntPtr) As IntPtr()
         Dim ChildHandles As IntPtr() = Nothing
         Dim Count As Integer = 0
-        Dim childHandle As IntPtr = GetWindow(ParentWindowHandle, GW_CHILD)
+        Dim childHandle As IntPtr = GetWindow(ParentWindowHandle, GetWindowType.GW_CHILD)
         While Not childHandle.Equals(IntPtr.Zero)
             ReDim Preserve ChildHandles(Count)
             ChildHandles(Count) = childHandle

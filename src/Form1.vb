@@ -70,7 +70,7 @@ Partial Public Class Form1
     ''' The A alias takes ANSI strings, which matches the default marshaling of a plain Declare.
     ''' Dropping the alias would need an Auto or Unicode Declare.
     ''' </summary>
-    Private Declare Function FindWindow Lib "user32" Alias "FindWindowA" (ByVal lpClassName As String, ByVal lpWindowName As String) As IntPtr
+    Private Declare Function FindWindow Lib "user32" Alias "FindWindowA" (<Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpClassName As String, <Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpWindowName As String) As IntPtr
     ''' <summary>
     ''' With Auto on Windows NT or later, this binds to the wide-character GetWindowW.
     ''' </summary>
@@ -105,6 +105,10 @@ Partial Public Class Form1
     Public ESPDelay As Double = My.Settings.ESPDelay
     Public PooferSpin As Integer = My.Settings.PooferSpin
     Public masterMindLastCharacter As String
+    Public numRounds As Integer
+    Public AutoCountdown As Integer
+    Public AutoActive As String
+    Public TopNumPlayers As Integer
     Private WorldNotFound As Boolean = False
     ''' <summary>
     ''' Declared As Object, so calls on these lists are late-bound and only checked at run time.
@@ -127,6 +131,18 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub New()
         InitializeComponent()
+    End Sub
+
+    ''' <summary>
+    ''' Waits the given number of seconds while the window keeps handling its events, so the
+    ''' timers tick during the wait.
+    ''' </summary>
+    Public Sub Delay(ByVal seconds As Double)
+        Dim stopAt As Date = Now.AddSeconds(seconds)
+        While Now < stopAt
+            Application.DoEvents()
+            Thread.Sleep(10)
+        End While
     End Sub
 
     'Form overrides dispose to clean up the component list.

@@ -1,0 +1,30 @@
+''' <summary>
+''' Orders ListView rows by the text of one column: numbers as numbers, other text
+''' alphabetically, descending when asked.
+''' </summary>
+Public Class clsListviewSorter
+    Implements IComparer
+
+    Private m_ColumnNumber As Integer
+    Private m_SortOrder As SortOrder
+
+    Public Sub New(ByVal column_number As Integer, ByVal sort_order As SortOrder)
+        m_ColumnNumber = column_number
+        m_SortOrder = sort_order
+    End Sub
+
+    Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
+        Dim string_x As String = DirectCast(x, ListViewItem).SubItems(m_ColumnNumber).Text
+        Dim string_y As String = DirectCast(y, ListViewItem).SubItems(m_ColumnNumber).Text
+        Dim result As Integer
+        If IsNumeric(string_x) And IsNumeric(string_y) Then
+            result = Val(string_x).CompareTo(Val(string_y))
+        Else
+            result = String.Compare(string_x, string_y)
+        End If
+        If m_SortOrder = SortOrder.Descending Then
+            Return -result
+        End If
+        Return result
+    End Function
+End Class

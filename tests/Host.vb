@@ -1,0 +1,105 @@
+Imports System.Reflection
+Imports System.Threading
+Imports Master_Mind_Hoster
+Imports Program = Master_Mind_Hoster.My
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs each job as a host would: the program's own Form1 from My.Forms on a thread of its own,
+''' the world client's stand-in found beside the program, and the chat file as the only window on
+''' the world. Message boxes are answered by clicking their buttons.
+''' </summary>
+Public Module Host
+
+    Public ReadOnly Folder As String = Application.StartupPath
+    Public ReadOnly ChatFile As String = Path.Combine(Folder, "chat.txt")
+    Public Captions As New List(Of String)
+
+    Friend Function Settings() As Program.MySettings
+        Return Program.MySettings.Default
+    End Function
+
+    ''' <summary>
+    ''' Starts Form1 with short delays and a chat holding the given lines (no chat file when
+    ''' Nothing), runs the job and closes the form without the exit prompt.
+    ''' </summary>
+    Public Sub Run(job As Action(Of Form1), Optional chat As String() = Nothing, Optional show As Boolean = True)
+        Dim failure As Exception = Nothing
+        Dim worker As New Thread(
+            Sub()
+                Dim form As Form1 = Nothing
+                AddHandler Application.ThreadException, Sub(sender, e) failure = e.Exception
+                Try
+                    Environment.CurrentDirectory = Folder
+                    Environment.SetEnvironmentVariable("VZ_AWAY", Nothing)
+                    For Each name In {"chat.txt", "MasterMind.rbu", "Monthly.txt"}
+                        File.Delete(Path.Combine(Folder, name))
+                    Next
+                    If chat IsNot Nothing Then File.WriteAllLines(ChatFile, chat)
+                    Captions.Clear()
+                    settings.Reset()
+                    settings.TalkDelay = 0
+                    settings.ESPDelay = 0
+                    settings.PooferSpin = 10
+                    settings.TimerEnabled = "No"
+                    settings.Save()
+                    form = Program.MyProject.Forms.Form1
+                    If show Then form.Show() : Application.DoEvents()
+                    job(form)
+                Catch ex As Exception
+                    failure = If(TypeOf ex Is TargetInvocationException, ex.InnerException, ex)
+                Finally
+                    If form IsNot Nothing AndAlso Not form.IsDisposed Then form.Dispose()
+                End Try
+            End Sub)
+        worker.SetApartmentState(ApartmentState.STA)
+        worker.Start()
+        worker.Join()
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    ''' <summary>Clicks a button whose handler waits for MouseClick.</summary>
+    Public Sub Click(button As Control)
+        GetType(Control).GetMethod("OnMouseClick", BindingFlags.Instance Or BindingFlags.NonPublic).
+            Invoke(button, {New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)})
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next message boxes or dialogs in turn by clicking the buttons named, keeping
+    ''' each box's caption in Captions.
+    ''' </summary>
+    Public Sub Answer(ParamArray buttons As String())
+        Dim waiting As New Queue(Of String)(buttons)
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 20}
+        AddHandler timer.Tick,
+            Sub()
+                For Each box As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                    If TypeOf box Is Form1 Then Continue For
+                    Dim target = box.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = waiting.Peek())
+                    If target IsNot Nothing Then
+                        Captions.Add(box.Text)
+                        waiting.Dequeue()
+                        If waiting.Count = 0 Then timer.Stop()
+                        target.PerformClick()
+                        Exit For
+                    End If
+                Next
+            End Sub
+        timer.Start()
+    End Sub
+
+    Public Function Chat() As String()
+        Return File.ReadAllLines(ChatFile)
+    End Function
+
+    ''' <summary>The chat lines written since the given count of lines.</summary>
+    Public Function ChatSince(count As Integer) As String()
+        Return Chat().Skip(count).ToArray()
+    End Function
+
+    Public Sub Say(line As String)
+        File.AppendAllText(ChatFile, line & vbLf)
+    End Sub
+
+End Module
