@@ -653,14 +653,14 @@ Partial Public Class Form1
                             End If
                         Next
                         ' Scores are sorted descending, and each score is then matched back to a
-                        ' row in the copy lv.
+                        ' row in the copy lv whose points column holds it.
                         arr.Sort()
                         arr.Reverse()
                         Dim counter As Integer = 0
                         Dim currentNum As Integer = 0
                         Dim Results As New List(Of String)
                         For i = 0 To arr.Count - 1
-                            Dim item As ListViewItem = lv.FindItemWithText(arr(i).ToString)
+                            Dim item As ListViewItem = lv.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(row) CInt(row.SubItems(1).Text) = CInt(arr(i)))
                             ' The matched row is removed so players with the same score are each
                             ' spoken once, rather than the first one repeatedly.
                             lv.Items.RemoveAt(item.Index)

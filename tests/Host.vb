@@ -21,10 +21,11 @@ Public Module Host
     End Function
 
     ''' <summary>
-    ''' Starts Form1 with short delays and a chat holding the given lines (no chat file when
-    ''' Nothing), runs the job and closes the form without the exit prompt.
+    ''' Starts Form1 with short delays and a chat holding the given lines (no chat file without the
+    ''' client), runs the job and closes the form without the exit prompt.
     ''' </summary>
-    Public Sub Run(job As Action(Of Form1), Optional chat As String() = Nothing, Optional show As Boolean = True)
+    Public Sub Run(job As Action(Of Form1), Optional chat As String() = Nothing, Optional show As Boolean = True, Optional fresh As Boolean = True,
+                   Optional client As Boolean = True)
         Dim failure As Exception = Nothing
         Dim worker As New Thread(
             Sub()
@@ -33,10 +34,10 @@ Public Module Host
                 Try
                     Environment.CurrentDirectory = Folder
                     Environment.SetEnvironmentVariable("VZ_AWAY", Nothing)
-                    For Each name In {"chat.txt", "MasterMind.rbu", "Monthly.txt"}
+                    For Each name In If(fresh, {"chat.txt", "MasterMind.rbu", "Monthly.txt"}, {"chat.txt"})
                         File.Delete(Path.Combine(Folder, name))
                     Next
-                    If chat IsNot Nothing Then File.WriteAllLines(ChatFile, chat)
+                    If client Then File.WriteAllLines(ChatFile, If(chat, {"World: Welcome"}))
                     Captions.Clear()
                     settings.Reset()
                     settings.TalkDelay = 0
@@ -101,5 +102,61 @@ Public Module Host
     Public Sub Say(line As String)
         File.AppendAllText(ChatFile, line & vbLf)
     End Sub
+
+    ''' <summary>Starts a game and registers the players named, through Get Registers.</summary>
+    Public Sub Register(form As Form1, ParamArray names As String())
+        Click(form.btnStartGame)
+        For Each name In names
+            Say("ESP from " & name & ": Register my mind please!")
+        Next
+        Click(form.btnGetRegisters)
+    End Sub
+
+    ''' <summary>Answers Yes to "Start Game?" and sends the first round's spins.</summary>
+    Public Sub NewRound(form As Form1)
+        Answer("Yes")
+        Click(form.btnNextRound)
+    End Sub
+
+    ''' <summary>A line of MasterMind.rbu before it is encrypted: the eleven columns of a player.</summary>
+    Public Function Row(name As String, level As Integer, points As Integer, Optional round As Integer = 1,
+                        Optional gold As Integer = 0, Optional silver As Integer = 0, Optional solution As String = "0101",
+                        Optional flag As String = "N", Optional sent As Boolean = False) As String
+        Return String.Join("|", {name, level, points, round, "66666666666666666666666666666666", gold, silver, solution, flag, sent, "x"}) & "|"
+    End Function
+
+    ''' <summary>Saves the rows as MasterMind.rbu and recovers them through File > Recover.</summary>
+    Public Sub Recover(form As Form1, ParamArray rows As String())
+        File.WriteAllLines(Path.Combine(Folder, "MasterMind.rbu"), rows.Select(Function(r) form.EncryptSpin(r)))
+        form.RecoverToolStripMenuItem.PerformClick()
+    End Sub
+
+    ''' <summary>A player ESPs the encrypted results of a round back to the host.</summary>
+    Public Sub SendResult(form As Form1, name As String, level As Integer, points As Integer, round As Integer,
+                          Optional flag As String = "N", Optional last As String = Nothing)
+        Dim results = String.Join("|", {level, points, round, "66666666666666666666666666661100", 2, 1, "0101", flag,
+                                        If(last, Settings.LastCharacter)}) & "|"
+        Say("ESP from " & name & ": SpinSend|" & form.EncryptSpin(results) & "|")
+    End Sub
+
+    ''' <summary>The last spin ESPed to the player, decrypted.</summary>
+    Public Function SpinTo(form As Form1, name As String) As String
+        Dim prefix = "ESP to " & name & ": Spin|"
+        Return form.DecryptSpin(Chat().Last(Function(line) line.StartsWith(prefix)).Substring(prefix.Length))
+    End Function
+
+    ''' <summary>Lets the program run, its timers included, until the condition holds or the time is up.</summary>
+    Public Function WaitFor(condition As Func(Of Boolean), seconds As Double) As Boolean
+        Dim stopAt = Now.AddSeconds(seconds)
+        While Not condition() AndAlso Now < stopAt
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+        Return condition()
+    End Function
+
+    Public Function Player(form As Form1, name As String) As ListViewItem
+        Return form.ListView1.Items.Cast(Of ListViewItem)().Single(Function(item) item.Text = name)
+    End Function
 
 End Module
