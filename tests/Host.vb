@@ -31,6 +31,20 @@ Public Module Host
             Sub()
                 Dim form As Form1 = Nothing
                 AddHandler Application.ThreadException, Sub(sender, e) failure = e.Exception
+                ' A box that no test answers is closed after a while, and fails the test.
+                Dim opened As New Dictionary(Of Form, Date)
+                Dim guard As New System.Windows.Forms.Timer With {.Interval = 500}
+                AddHandler guard.Tick,
+                    Sub()
+                        For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso Not f.InvokeRequired).ToList()
+                            If Not opened.ContainsKey(box) Then opened(box) = Now
+                            If Now > opened(box).AddSeconds(5) Then
+                                failure = New Exception("Unanswered: " & box.Text)
+                                box.Close()
+                            End If
+                        Next
+                    End Sub
+                guard.Start()
                 Try
                     Environment.CurrentDirectory = Folder
                     Environment.SetEnvironmentVariable("VZ_AWAY", Nothing)
@@ -49,7 +63,7 @@ Public Module Host
                     If show Then form.Show() : Application.DoEvents()
                     job(form)
                 Catch ex As Exception
-                    failure = If(TypeOf ex Is TargetInvocationException, ex.InnerException, ex)
+                    failure = If(failure, If(TypeOf ex Is TargetInvocationException, ex.InnerException, ex))
                 Finally
                     If form IsNot Nothing AndAlso Not form.IsDisposed Then form.Dispose()
                 End Try
@@ -76,7 +90,7 @@ Public Module Host
         AddHandler timer.Tick,
             Sub()
                 For Each box As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                    If TypeOf box Is Form1 Then Continue For
+                    If TypeOf box Is Form1 OrElse box.InvokeRequired OrElse Not box.Visible Then Continue For
                     Dim target = box.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = waiting.Peek())
                     If target IsNot Nothing Then
                         Captions.Add(box.Text)
@@ -86,6 +100,20 @@ Public Module Host
                         Exit For
                     End If
                 Next
+            End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>Works in the next dialog that opens, as the host would.</summary>
+    Public Sub InDialog(work As Action(Of Form))
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 20}
+        AddHandler timer.Tick,
+            Sub()
+                Dim dialog = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) Not TypeOf f Is Form1 AndAlso Not f.InvokeRequired AndAlso f.Visible)
+                If dialog IsNot Nothing Then
+                    timer.Stop()
+                    work(dialog)
+                End If
             End Sub
         timer.Start()
     End Sub

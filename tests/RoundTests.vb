@@ -173,3 +173,54 @@ Public Class RoundTests
     End Sub
 
 End Class
+
+Public Class PlayerMenuTests
+
+    <Fact>
+    Public Sub PlayerMenuWorksOnTheSelectedPlayer()
+        Run(Sub(form)
+                Recover(form, Row("Ann", 2, 4, round:=3), Row("Bob", 1, 0, round:=3))
+                Player(form, "Ann").Selected = True
+                Dim said = Chat().Length
+                Answer("Yes")
+                form.ReSendSpinToPlayerToolStripMenuItem.PerformClick()
+                Assert.Equal("2|4|3|66666666666666666666666666666666|0|0|0101|N|x|", SpinTo(form, "Ann"))
+                Assert.Equal("ESP to Ann: ** Get Your Gems for Round 3 and Send in Your Results **", Chat().Last())
+                form.ESPPlayerToSendInResultsToolStripMenuItem.PerformClick()
+                Assert.Equal("ESP to Ann: Please Send in Your Results Now!", Chat().Last())
+                Answer("Yes")
+                form.OverrideSelectedPlayerToolStripMenuItem.PerformClick()
+                Assert.Equal("Host: Host Overrides Check Sends", Chat().Last())
+                Assert.Equal("True", Player(form, "Ann").SubItems(9).Text)
+
+                said = Chat().Length
+                form.ReSendSpinsToAllPlayersToolStripMenuItem.PerformClick()
+                Assert.Equal({"Ann", "Bob"}, ChatSince(said).Where(Function(line) line.Contains(": Spin|")).Select(Function(line) line.Split(":"c)(0).Substring(7)))
+                Assert.Equal("Host: ** Get Your Gems for Round 3 and Send in Your Results **", Chat().Last())
+                Assert.Equal("False", Player(form, "Ann").SubItems(9).Text)
+
+                Answer("Yes")
+                form.DeletePlayerToolStripMenuItem.PerformClick()
+                Assert.Equal("Host: x Ann has been deleted from the game x", Chat().Last())
+                Assert.Equal("Players 1", form.ListView1.Columns(0).Text)
+                Assert.Equal({"Bob"}, File.ReadAllLines("MasterMind.rbu").Select(Function(line) form.DecryptSpin(line).Split("|"c)(0)))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PlayerMenuWarnsWhenNoPlayerIsSelected()
+        Run(Sub(form)
+                Recover(form, Row("Ann", 1, 0))
+                Dim said = Chat().Length
+                Answer("OK", "OK", "OK", "OK")
+                form.DeletePlayerToolStripMenuItem.PerformClick()
+                form.ReSendSpinToPlayerToolStripMenuItem.PerformClick()
+                form.ESPPlayerToSendInResultsToolStripMenuItem.PerformClick()
+                form.OverrideSelectedPlayerToolStripMenuItem.PerformClick()
+                Assert.Equal({"No Selected Player!", "No Selected Player!", "No Selected Player!", "No Selected Player to Override!"}, Captions)
+                Assert.Empty(ChatSince(said))
+                Assert.Equal({"Ann"}, form.ListView1.Items.Cast(Of ListViewItem)().Select(Function(item) item.Text))
+            End Sub)
+    End Sub
+
+End Class
