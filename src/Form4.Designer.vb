@@ -55,6 +55,7 @@ Partial Class Form4
         '
         'TextBoxMacro1
         '
+        Me.TextBoxMacro1.AcceptsReturn = True
         Me.TextBoxMacro1.Multiline = True
         Me.TextBoxMacro1.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.TextBoxMacro1.Location = New System.Drawing.Point(12, 28)
@@ -73,6 +74,7 @@ Partial Class Form4
         '
         'TextBoxMacro2
         '
+        Me.TextBoxMacro2.AcceptsReturn = True
         Me.TextBoxMacro2.Multiline = True
         Me.TextBoxMacro2.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.TextBoxMacro2.Location = New System.Drawing.Point(178, 28)
@@ -91,6 +93,7 @@ Partial Class Form4
         '
         'TextBoxMacro3
         '
+        Me.TextBoxMacro3.AcceptsReturn = True
         Me.TextBoxMacro3.Multiline = True
         Me.TextBoxMacro3.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.TextBoxMacro3.Location = New System.Drawing.Point(344, 28)
@@ -109,6 +112,7 @@ Partial Class Form4
         '
         'TextBoxMacro4
         '
+        Me.TextBoxMacro4.AcceptsReturn = True
         Me.TextBoxMacro4.Multiline = True
         Me.TextBoxMacro4.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.TextBoxMacro4.Location = New System.Drawing.Point(12, 124)
@@ -127,6 +131,7 @@ Partial Class Form4
         '
         'TextBoxMacro5
         '
+        Me.TextBoxMacro5.AcceptsReturn = True
         Me.TextBoxMacro5.Multiline = True
         Me.TextBoxMacro5.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.TextBoxMacro5.Location = New System.Drawing.Point(178, 124)
@@ -145,6 +150,7 @@ Partial Class Form4
         '
         'TextBoxMacro6
         '
+        Me.TextBoxMacro6.AcceptsReturn = True
         Me.TextBoxMacro6.Multiline = True
         Me.TextBoxMacro6.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.TextBoxMacro6.Location = New System.Drawing.Point(344, 124)
@@ -163,6 +169,7 @@ Partial Class Form4
         '
         'TextBoxMacro7
         '
+        Me.TextBoxMacro7.AcceptsReturn = True
         Me.TextBoxMacro7.Multiline = True
         Me.TextBoxMacro7.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.TextBoxMacro7.Location = New System.Drawing.Point(12, 220)
@@ -181,6 +188,7 @@ Partial Class Form4
         '
         'TextBoxMacro8
         '
+        Me.TextBoxMacro8.AcceptsReturn = True
         Me.TextBoxMacro8.Multiline = True
         Me.TextBoxMacro8.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.TextBoxMacro8.Location = New System.Drawing.Point(178, 220)
@@ -199,6 +207,7 @@ Partial Class Form4
         '
         'TextBoxMacro9
         '
+        Me.TextBoxMacro9.AcceptsReturn = True
         Me.TextBoxMacro9.Multiline = True
         Me.TextBoxMacro9.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.TextBoxMacro9.Location = New System.Drawing.Point(344, 220)

@@ -20,13 +20,13 @@
 #define WM_GETTEXTLENGTH 0x0E
 #define WM_LBUTTONDOWN 0x201
 #define WM_LBUTTONUP 0x202
-#define MAX_MAIL 16
+#define MAIL 16
 
-/* The open "ESP Mail" windows. Window k has the handle (k + 1) * 16, its "Send" button that
- * handle + 1 and its "Cancel" button that handle + 2. */
-static char mail_to[MAX_MAIL][256];
-static int mail_open[MAX_MAIL];
-static int mail_down[MAX_MAIL];
+/* The "ESP Mail" window has the handle MAIL, its "Send" button MAIL + 1 and its "Cancel" button
+ * MAIL + 2. One is open at a time, for the avatar of the last ESP not delivered. */
+static char mail_to[256];
+static int mail_open;
+static int mail_down;
 
 static const char *setting(const char *name, const char *fallback)
 {
@@ -137,16 +137,11 @@ int DapiSpeak(char *txt, int timeout)
 int DapiESP(char *avatar, char *txt, int timeout)
 {
     char speaker[300];
-    int k;
     (void)timeout;
     if (is_away(avatar)) {
-        for (k = 0; k < MAX_MAIL && mail_open[k]; k++)
-            ;
-        if (k < MAX_MAIL) {
-            snprintf(mail_to[k], sizeof mail_to[k], "%s", avatar);
-            mail_open[k] = 1;
-            mail_down[k] = 0;
-        }
+        snprintf(mail_to, sizeof mail_to, "%s", avatar);
+        mail_open = 1;
+        mail_down = 0;
         one_byte_per_character(avatar);
         one_byte_per_character(txt);
         return 0;
@@ -160,31 +155,25 @@ int DapiESP(char *avatar, char *txt, int timeout)
 
 intptr_t FindWindowA(char *className, char *windowName)
 {
-    int k;
-    if (!windowName || strcmp(windowName, "ESP Mail") != 0)
-        return 0;
-    for (k = 0; k < MAX_MAIL; k++)
-        if (mail_open[k])
-            return (intptr_t)(k + 1) * 16;
-    return 0;
+    (void)className;
+    return mail_open && windowName && strcmp(windowName, "ESP Mail") == 0 ? MAIL : 0;
 }
 
 intptr_t GetWindow(intptr_t hwnd, unsigned int cmd)
 {
-    int k = (int)(hwnd / 16) - 1, part = (int)(hwnd % 16);
-    if (k < 0 || k >= MAX_MAIL || !mail_open[k])
+    if (!mail_open)
         return 0;
-    if ((cmd == GW_CHILD && part == 0) || (cmd == GW_HWNDNEXT && part == 1))
+    if ((cmd == GW_CHILD && hwnd == MAIL) || (cmd == GW_HWNDNEXT && hwnd == MAIL + 1))
         return hwnd + 1;
     return 0;
 }
 
 intptr_t SendMessage(intptr_t hwnd, int msg, intptr_t wParam, intptr_t lParam)
 {
-    int k = (int)(hwnd / 16) - 1, part = (int)(hwnd % 16);
+    int part = (int)(hwnd - MAIL);
     const char *caption = part == 1 ? "Send" : part == 2 ? "Cancel" : "ESP Mail";
     char line[300];
-    if (k < 0 || k >= MAX_MAIL || !mail_open[k])
+    if (!mail_open || part < 0 || part > 2)
         return 0;
     switch (msg) {
     case WM_GETTEXTLENGTH:
@@ -193,15 +182,15 @@ intptr_t SendMessage(intptr_t hwnd, int msg, intptr_t wParam, intptr_t lParam)
         snprintf((char *)lParam, (size_t)(int)wParam, "%s", caption);
         return (intptr_t)strlen((char *)lParam);
     case WM_LBUTTONDOWN:
-        mail_down[k] = part;
+        mail_down = part;
         return 0;
     case WM_LBUTTONUP:
-        if (part == 2 && mail_down[k] == 2) {
-            mail_open[k] = 0;
-            snprintf(line, sizeof line, "ESP Mail to %s was cancelled", mail_to[k]);
+        if (part == 2 && mail_down == 2) {
+            mail_open = 0;
+            snprintf(line, sizeof line, "ESP Mail to %s was cancelled", mail_to);
             append_line("<system>", line);
         }
-        mail_down[k] = 0;
+        mail_down = 0;
         return 0;
     }
     return 0;

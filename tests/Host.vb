@@ -53,12 +53,14 @@ Public Module Host
                     Next
                     If client Then File.WriteAllLines(ChatFile, If(chat, {"World: Welcome"}))
                     Captions.Clear()
-                    settings.Reset()
-                    settings.TalkDelay = 0
-                    settings.ESPDelay = 0
-                    settings.PooferSpin = 10
-                    settings.TimerEnabled = "No"
-                    settings.Save()
+                    For Each setting As Configuration.SettingsProperty In Settings.Properties
+                        Settings(setting.Name) = New Configuration.SettingsPropertyValue(setting) With {.SerializedValue = setting.DefaultValue}.PropertyValue
+                    Next
+                    Settings.TalkDelay = 0
+                    Settings.ESPDelay = 0
+                    Settings.PooferSpin = 10
+                    Settings.TimerEnabled = "No"
+                    Settings.Save()
                     form = Program.MyProject.Forms.Form1
                     If show Then form.Show() : Application.DoEvents()
                     job(form)

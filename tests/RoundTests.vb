@@ -34,6 +34,19 @@ Public Class RoundTests
     End Sub
 
     <Fact>
+    Public Sub EachLevelSpinsFourPegsOfOneMoreColourUpToSix()
+        Run(Sub(form)
+                Dim generate = GetType(Form1).GetMethod("GenerateHosterSpin", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                For level = 1 To 6
+                    Dim pegs = Enumerable.Range(0, 200).SelectMany(Function(n) CStr(generate.Invoke(form, {level}))).ToList()
+                    Assert.Equal(800, pegs.Count)
+                    Assert.Equal(Math.Min(level, 5), pegs.Max(Function(peg) Val(peg)))
+                    Assert.Equal(0, pegs.Min(Function(peg) Val(peg)))
+                Next
+            End Sub, show:=False)
+    End Sub
+
+    <Fact>
     Public Sub NewRoundWithNoPlayersWarns()
         Run(Sub(form)
                 Click(form.btnStartGame)

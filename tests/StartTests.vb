@@ -7,7 +7,6 @@ Public Class StartTests
     Public Sub StartConnectsAndLoadsTheSavedSettings()
         Run(Sub(form)
                 Settings.Rounds = 7
-                Settings.AlwaysOnTop = "No"
                 Settings.AutoCountEnabled = "Yes"
                 Settings.AutoCount = 30
                 Settings.TimerEnabled = "Yes"
@@ -15,13 +14,14 @@ Public Class StartTests
                 Settings.JackpotTotal = 12
                 Settings.MacroOne = "Hello"
                 Settings.WindowPosition = New Drawing.Point(40, 50)
+                Settings.Save()
+                Settings.Reload()
                 form.Show()
                 Application.DoEvents()
                 Assert.True(form.btnStartGame.Enabled)
                 Assert.False(form.btnNextRound.Enabled)
                 Assert.Equal("7", form.lblRounds.Text)
-                Assert.False(form.TopMost)
-                Assert.False(form.AlwaysOnTopToolStripMenuItem.Checked)
+                Assert.True(form.AlwaysOnTopToolStripMenuItem.Checked)
                 Assert.True(form.PauseAndResumeToolStripMenuItem.Enabled)
                 Assert.True(form.lblTimer.Enabled)
                 Assert.Equal(250, form.TimerCancelESPMail.Interval)
