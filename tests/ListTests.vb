@@ -57,43 +57,44 @@ Public Class ListTests
     ''' <summary>Alice's level and Cy's round begin with Bob's points: each list must go by the points.</summary>
     Private Shared ReadOnly Scores As String() = {Row("Alice", 1, 0), Row("Bob", 1, 1, round:=10), Row("Cy", 2, 10), Row("Dee", 3, 1, round:=10)}
 
+    ''' <summary>The players of Scores as the lists read them, highest first, in dense places 1, 2, 2, 3.</summary>
+    Private Shared ReadOnly Ranking As String() = {"Host: Cy = 10", "Host: Bob = 1  tie", "Host: Dee = 1  tie", "Host: Alice = 0"}
+
+    ''' <summary>Top Players 1 to 5, the heading and how many players the top places hold.</summary>
+    Public Shared ReadOnly Property Tops As Object()() = {
+        New Object() {1, "Winner is", 1}, New Object() {2, "Winners are", 3}, New Object() {3, "Winners are", 4},
+        New Object() {4, "Winners are", 4}, New Object() {5, "Winners are", 4}}
+
+    Private Shared Function TopPlaces(top As Integer, heading As String, count As Integer) As IEnumerable(Of String)
+        Return {"Host: The Top " & top & " " & heading & "... "}.Concat(Ranking.Take(count)).Concat({"Host: ** End of List **"})
+    End Function
+
     <Fact>
     Public Sub ListScoresReadsThePointsHighestFirstWithTies()
         Run(Sub(form)
                 Recover(form, Scores)
-                Assert.Equal({"Host: Total Points... ", "Host: Cy = 10", "Host: Bob = 1  tie", "Host: Dee = 1  tie", "Host: Alice = 0",
-                              "Host: ** End of Points **"}, Lines(form, form.btnListScores))
+                Assert.Equal({"Host: Total Points... "}.Concat(Ranking).Concat({"Host: ** End of Points **"}), Lines(form, form.btnListScores))
             End Sub)
     End Sub
 
     <Theory>
-    <InlineData(1, "Winner is", 1)>
-    <InlineData(2, "Winners are", 3)>
-    <InlineData(3, "Winners are", 4)>
-    <InlineData(4, "Winners are", 4)>
-    <InlineData(5, "Winners are", 4)>
+    <MemberData(NameOf(Tops))>
     Public Sub ListTopWinnersReadsTheTopPlaces(top As Integer, heading As String, count As Integer)
         Run(Sub(form)
                 Settings.TopNumPlayers = top
                 Recover(form, Scores)
-                Assert.Equal({"Host: The Top " & top & " " & heading & "... ", "Host: Cy = 10", "Host: Bob = 1  tie", "Host: Dee = 1  tie", "Host: Alice = 0"}.Take(count + 1).
-                             Concat({"Host: ** End of List **"}), Lines(form, form.ListTopWinnersToolStripMenuItem))
+                Assert.Equal(TopPlaces(top, heading, count), Lines(form, form.ListTopWinnersToolStripMenuItem))
             End Sub)
     End Sub
 
     <Theory>
-    <InlineData(1, "Winner is", 1)>
-    <InlineData(2, "Winners are", 3)>
-    <InlineData(3, "Winners are", 4)>
-    <InlineData(4, "Winners are", 4)>
-    <InlineData(5, "Winners are", 4)>
+    <MemberData(NameOf(Tops))>
     Public Sub ListTopAndDPWinnersReadsTheTopPlacesThenTheDPWinners(top As Integer, heading As String, count As Integer)
         Run(Sub(form)
                 Settings.TopNumPlayers = top
                 Settings.DPWinners = New ArrayList From {"Alice|"}
                 Recover(form, Scores)
-                Assert.Equal({"Host: The Top " & top & " " & heading & "... ", "Host: Cy = 10", "Host: Bob = 1  tie", "Host: Dee = 1  tie", "Host: Alice = 0"}.Take(count + 1).
-                             Concat({"Host: ** End of List **", "Host: The DP Winners are... ", "Host: Alice", "Host: ** End of List **"}),
+                Assert.Equal(TopPlaces(top, heading, count).Concat({"Host: The DP Winners are... ", "Host: Alice", "Host: ** End of List **"}),
                              Lines(form, form.ListTopAndDPWinnersToolStripMenuItem))
             End Sub)
     End Sub
