@@ -34,9 +34,14 @@ static const char *setting(const char *name, const char *fallback)
     return value && *value ? value : fallback;
 }
 
+static const char *chat_path(void)
+{
+    return setting("VZ_CHAT", "chat.txt");
+}
+
 static void append_line(const char *speaker, const char *text)
 {
-    FILE *chat = fopen(setting("VZ_CHAT", "chat.txt"), "a");
+    FILE *chat = fopen(chat_path(), "a");
     if (!chat)
         return;
     fprintf(chat, "%s: %s\n", speaker, text);
@@ -90,7 +95,7 @@ int DapiStop(void)
 
 int DapiIsVZThere(void)
 {
-    FILE *chat = fopen(setting("VZ_CHAT", "chat.txt"), "r");
+    FILE *chat = fopen(chat_path(), "r");
     if (!chat)
         return 0;
     fclose(chat);
@@ -100,7 +105,7 @@ int DapiIsVZThere(void)
 /* Returns the chat's newest (length - 1) characters in memory that Mono frees. */
 char *DapiGetText(char *buffer, int length, int timeout)
 {
-    FILE *chat = fopen(setting("VZ_CHAT", "chat.txt"), "rb");
+    FILE *chat = fopen(chat_path(), "rb");
     char *text = NULL, *start;
     long size = 0, characters = 0;
     (void)buffer;

@@ -3,15 +3,10 @@ Imports Master_Mind_Hoster
 
 Public Class ListTests
 
-    Private Shared Function Lines(form As Form1, list As ToolStripMenuItem) As String()
+    ''' <summary>What the host says when the list's button or menu item is clicked.</summary>
+    Private Shared Function Lines(list As ComponentModel.Component) As String()
         Dim said = Chat().Length
-        list.PerformClick()
-        Return ChatSince(said)
-    End Function
-
-    Private Shared Function Lines(form As Form1, list As Button) As String()
-        Dim said = Chat().Length
-        Click(list)
+        If TypeOf list Is Button Then Click(DirectCast(list, Button)) Else DirectCast(list, ToolStripMenuItem).PerformClick()
         Return ChatSince(said)
     End Function
 
@@ -20,7 +15,7 @@ Public Class ListTests
         Run(Sub(form)
                 Recover(form, Row("Ann", 2, 1, flag:="Y"), Row("Bob", 1, 1))
                 Assert.Equal({"Host: The Following Players got a Level for Round 1... ", "Host: Ann", "Host: ** End of List **"},
-                             Lines(form, form.btnListLevels))
+                             Lines(form.btnListLevels))
             End Sub)
     End Sub
 
@@ -29,7 +24,7 @@ Public Class ListTests
         Run(Sub(form)
                 Recover(form, Row("Ann", 2, 1), Row("Bob", 3, 1), Row("Cy", 2, 0))
                 Assert.Equal({"Host: Total Levels Achieved... ", "Host: 3 - Bob", "Host: 2 - Ann, Cy", "Host: ** End of List **"},
-                             Lines(form, form.ListTotalLevelsAchievedToolStripMenuItem))
+                             Lines(form.ListTotalLevelsAchievedToolStripMenuItem))
             End Sub)
     End Sub
 
@@ -39,7 +34,7 @@ Public Class ListTests
                 Recover(form, Row("Ann", 5, 1, round:=25, solution:="0123"), Row("Bob", 5, 1, round:=25, solution:="4521"))
                 Assert.Equal({"Host: Game Over Solutions are... ", "Host: Ann - Green, Yellow, Orange, Blue",
                               "Host: Bob - Purple, Red, Orange, Yellow", "Host: ** End of List **"},
-                             Lines(form, form.ListGameOverSolutionsToolStripMenuItem))
+                             Lines(form.ListGameOverSolutionsToolStripMenuItem))
             End Sub)
     End Sub
 
@@ -48,9 +43,9 @@ Public Class ListTests
         Run(Sub(form)
                 Recover(form, Row("Ann", 1, 1, gold:=2, silver:=1), Row("Bob", 1, 1, gold:=2), Row("Cy", 1, 1, gold:=3))
                 Assert.Equal({"Host: Gold Pegs for Round 1... ", "Host: 3 - Cy", "Host: 2 - Ann, Bob", "Host: ** End of List **"},
-                             Lines(form, form.btnListGoldPegs))
+                             Lines(form.btnListGoldPegs))
                 Assert.Equal({"Host: Silver Pegs for Round 1... ", "Host: 1 - Ann", "Host: ** End of List **"},
-                             Lines(form, form.ListSilverPegsToolStripMenuItem))
+                             Lines(form.ListSilverPegsToolStripMenuItem))
             End Sub)
     End Sub
 
@@ -73,7 +68,7 @@ Public Class ListTests
     Public Sub ListScoresReadsThePointsHighestFirstWithTies()
         Run(Sub(form)
                 Recover(form, Scores)
-                Assert.Equal({"Host: Total Points... "}.Concat(Ranking).Concat({"Host: ** End of Points **"}), Lines(form, form.btnListScores))
+                Assert.Equal({"Host: Total Points... "}.Concat(Ranking).Concat({"Host: ** End of Points **"}), Lines(form.btnListScores))
             End Sub)
     End Sub
 
@@ -83,7 +78,7 @@ Public Class ListTests
         Run(Sub(form)
                 Settings.TopNumPlayers = top
                 Recover(form, Scores)
-                Assert.Equal(TopPlaces(top, heading, count), Lines(form, form.ListTopWinnersToolStripMenuItem))
+                Assert.Equal(TopPlaces(top, heading, count), Lines(form.ListTopWinnersToolStripMenuItem))
             End Sub)
     End Sub
 
@@ -95,7 +90,7 @@ Public Class ListTests
                 Settings.DPWinners = New ArrayList From {"Alice|"}
                 Recover(form, Scores)
                 Assert.Equal(TopPlaces(top, heading, count).Concat({"Host: The DP Winners are... ", "Host: Alice", "Host: ** End of List **"}),
-                             Lines(form, form.ListTopAndDPWinnersToolStripMenuItem))
+                             Lines(form.ListTopAndDPWinnersToolStripMenuItem))
             End Sub)
     End Sub
 
@@ -110,7 +105,7 @@ Public Class ListTests
                 Assert.Contains("Cy|17|", File.ReadAllLines("Monthly.txt"))
                 Assert.Equal({"Host: Monthly scores are... ", "Host: Cy = 17", "Host: Bob = 1  tie", "Host: Dee = 1  tie", "Host: 1Fan = 0  tie",
                               "Host: Alice = 0  tie", "Host: ** End of List **", "Host: Number of Monthly Players is 5"},
-                             Lines(form, form.ListMonthlyScoresToolStripMenuItem))
+                             Lines(form.ListMonthlyScoresToolStripMenuItem))
                 Answer("Yes", "OK")
                 form.DeleteMonthlyScoresToolStripMenuItem.PerformClick()
                 Assert.False(File.Exists("Monthly.txt"))
@@ -146,7 +141,7 @@ Public Class ListTests
                 Click(form.btnDPWinners)
                 Assert.Equal({"Players not found!"}, Captions)
                 Click(form.btnDPCaller)
-                Assert.Equal({"Host: The DP Winners are... ", "Host: Ann", "Host: ** End of List **"}, Lines(form, form.btnDPWinners))
+                Assert.Equal({"Host: The DP Winners are... ", "Host: Ann", "Host: ** End of List **"}, Lines(form.btnDPWinners))
             End Sub)
     End Sub
 
