@@ -168,7 +168,6 @@ Partial Public Class Form1
                 Dim row As New ListViewItem
                 Dim spin As String() = dline.Split("|"c)
                 row.Text = spin(0).ToString
-                ListView1.Items.Add(row)
                 row.SubItems.Add(spin(1).ToString)
                 row.SubItems.Add(spin(2).ToString)
                 row.SubItems.Add(spin(3).ToString)
@@ -182,6 +181,7 @@ Partial Public Class Form1
                 row.SubItems.Add(spin(8).ToString)
                 row.SubItems.Add(spin(9).ToString)
                 row.SubItems.Add(spin(10).ToString)
+                ListView1.Items.Add(row)
 
             End While
 

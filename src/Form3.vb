@@ -1,10 +1,25 @@
 Public Class Form3
 
     ''' <summary>
-    ''' Form1_Load fills the other boxes; the Top Players setting is read here.
+    ''' Each time the dialog opens, its boxes show the settings in force, so a Cancel leaves nothing behind.
     ''' </summary>
     Private Sub Form3_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+        NumericUpDownRounds.Value = My.Settings.Rounds
+        NumericUpDownTalkDelay.Value = My.Settings.TalkDelay
+        NumericUpDownESPDelay.Value = My.Settings.ESPDelay
+        NumericUpDownPooferSpin.Value = My.Settings.PooferSpin
+        ComboBoxTimerEnabled.Text = My.Settings.TimerEnabled
+        ComboBoxAlwaysOnTop.Text = My.Settings.AlwaysOnTop
+        ComboBoxAutoCountdown.Text = My.Settings.AutoCountEnabled
+        NumericUpDownAutoCountdown.Value = My.Settings.AutoCount
         NumericUpDownTopPlayers.Value = My.Settings.TopNumPlayers
+        ' Under Mono an up-down box that has read a typed value ignores the next text change, so
+        ' the host's next typed value would be lost. Two texts that are not numbers use that change
+        ' up, and each box goes back to showing its value.
+        For Each box As NumericUpDown In {NumericUpDownRounds, NumericUpDownTalkDelay, NumericUpDownESPDelay, NumericUpDownPooferSpin, NumericUpDownAutoCountdown, NumericUpDownTopPlayers}
+            box.Text = ""
+            box.Text = "-"
+        Next
     End Sub
 
     ''' <summary>

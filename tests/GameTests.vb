@@ -100,6 +100,7 @@ Public Class GameTests
                 Answer("OK")
                 Recover(form, Row("Ann", 2, 5, round:=3), "Bob|1|")
                 Assert.Single(Captions)
+                Assert.Equal("Players 1", form.ListView1.Columns(0).Text)
                 Assert.Equal("5", Player(form, "Ann").SubItems(2).Text)
                 Assert.Equal("3", form.lblRound.Text)
                 Assert.Equal("Host: Recovery Successful!", Chat().Last())

@@ -41,7 +41,7 @@ Public Class SettingsTests
         Run(Sub(form)
                 InDialog(Sub(dialog)
                              Dim game = DirectCast(dialog, Form3)
-                             game.NumericUpDownRounds.Value = 5
+                             game.NumericUpDownRounds.Text = "5"
                              game.NumericUpDownTalkDelay.Value = 0.25D
                              game.NumericUpDownPooferSpin.Value = 77
                              game.ComboBoxTimerEnabled.Text = "Yes"
@@ -63,12 +63,23 @@ Public Class SettingsTests
                 Assert.Equal("Host: * Auto Countdown is Set at 20 Seconds *", Chat().Last())
 
                 InDialog(Sub(dialog)
-                             DirectCast(dialog, Form3).NumericUpDownRounds.Value = 9
+                             DirectCast(dialog, Form3).NumericUpDownRounds.Text = "9"
+                             DirectCast(dialog, Form3).ComboBoxTimerEnabled.Text = "No"
                              DirectCast(dialog, Form3).btnSettingsCancel.PerformClick()
                          End Sub)
                 form.GameSettingsToolStripMenuItem.PerformClick()
                 Assert.Equal(5, Settings.Rounds)
                 Assert.Equal("5", form.lblRounds.Text)
+                Dim shown As String() = Nothing
+                InDialog(Sub(dialog)
+                             Dim game = DirectCast(dialog, Form3)
+                             shown = {game.NumericUpDownRounds.Text, game.ComboBoxTimerEnabled.Text}
+                             game.NumericUpDownRounds.Text = "6"
+                             game.btnSettingsOK.PerformClick()
+                         End Sub)
+                form.GameSettingsToolStripMenuItem.PerformClick()
+                Assert.Equal({"5", "Yes"}, shown)
+                Assert.Equal({"6", "Yes"}, {form.lblRounds.Text, Settings.TimerEnabled})
             End Sub)
     End Sub
 
