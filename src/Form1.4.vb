@@ -82,7 +82,7 @@ Partial Public Class Form1
                     ' give ranks 1, 1, 2, 3, so a top 3 readout lists four players. The loop runs
                     ' over every score, but rows past the last kept rank add nothing.
                     For i As Integer = 0 To Ranks.Count - 1
-                        Dim lv As ListViewItem = listview2.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(row) CInt(row.SubItems(2).Text) = CInt(Ranks(i)))
+                        Dim lv As ListViewItem = FindScoreRow(listview2, 2, Ranks(i))
                         ' Each match is removed from the copy, so it cannot be returned again and
                         ' the next search for a repeated score moves on to another player. A
                         ' failed search leaves lv as Nothing, and the Catch below reports it.
@@ -166,7 +166,7 @@ Partial Public Class Form1
 
                     Dim WinnersList As New List(Of String)
                     For i As Integer = 0 To Ranks.Count - 1
-                        Dim lv As ListViewItem = listview2.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(row) CInt(row.SubItems(2).Text) = CInt(Ranks(i)))
+                        Dim lv As ListViewItem = FindScoreRow(listview2, 2, Ranks(i))
                         listview2.Items.RemoveAt(lv.Index)
 
                         If Not CurrentRank = CInt(Ranks(i)) Then
@@ -243,7 +243,7 @@ Partial Public Class Form1
 
                     Dim WinnersList As New List(Of String)
                     For i As Integer = 0 To Ranks.Count - 1
-                        Dim lv As ListViewItem = listview2.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(row) CInt(row.SubItems(2).Text) = CInt(Ranks(i)))
+                        Dim lv As ListViewItem = FindScoreRow(listview2, 2, Ranks(i))
                         listview2.Items.RemoveAt(lv.Index)
 
                         If Not CurrentRank = CInt(Ranks(i)) Then
@@ -324,7 +324,7 @@ Partial Public Class Form1
 
                     Dim WinnersList As New List(Of String)
                     For i As Integer = 0 To Ranks.Count - 1
-                        Dim lv As ListViewItem = listview2.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(row) CInt(row.SubItems(2).Text) = CInt(Ranks(i)))
+                        Dim lv As ListViewItem = FindScoreRow(listview2, 2, Ranks(i))
                         listview2.Items.RemoveAt(lv.Index)
 
                         If Not CurrentRank = CInt(Ranks(i)) Then
@@ -397,7 +397,7 @@ Partial Public Class Form1
 
                     Dim WinnersList As New List(Of String)
                     For i As Integer = 0 To Ranks.Count - 1
-                        Dim lv As ListViewItem = listview2.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(row) CInt(row.SubItems(2).Text) = CInt(Ranks(i)))
+                        Dim lv As ListViewItem = FindScoreRow(listview2, 2, Ranks(i))
                         listview2.Items.RemoveAt(lv.Index)
 
                         If Not CurrentRank = CInt(Ranks(i)) Then

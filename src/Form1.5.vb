@@ -60,7 +60,7 @@ Partial Public Class Form1
                     For i As Integer = 0 To scores.Count - 1
                         ' Finds a remaining player whose score (sub-item 2) is this score. If no
                         ' item matches, found is Nothing and the next line throws into the Catch.
-                        Dim found As ListViewItem = sortView.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(row) CInt(row.SubItems(2).Text) = CInt(scores(i)))
+                        Dim found As ListViewItem = FindScoreRow(sortView, 2, scores(i))
                         ' Removing the match means the next equal score finds a different player
                         ' instead of the same one again.
                         sortView.Items.RemoveAt(found.Index)
@@ -129,7 +129,7 @@ Partial Public Class Form1
                     Dim place As Integer = 0
                     Dim winners As New List(Of String)()
                     For i As Integer = 0 To scores.Count - 1
-                        Dim found As ListViewItem = sortView.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(row) CInt(row.SubItems(2).Text) = CInt(scores(i)))
+                        Dim found As ListViewItem = FindScoreRow(sortView, 2, scores(i))
                         sortView.Items.RemoveAt(found.Index)
                         If lastScore <> CInt(scores(i)) Then
                             lastScore = CInt(scores(i))
@@ -190,7 +190,7 @@ Partial Public Class Form1
                     Dim place As Integer = 0
                     Dim winners As New List(Of String)()
                     For i As Integer = 0 To scores.Count - 1
-                        Dim found As ListViewItem = sortView.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(row) CInt(row.SubItems(2).Text) = CInt(scores(i)))
+                        Dim found As ListViewItem = FindScoreRow(sortView, 2, scores(i))
                         sortView.Items.RemoveAt(found.Index)
                         If lastScore <> CInt(scores(i)) Then
                             lastScore = CInt(scores(i))
@@ -254,7 +254,7 @@ Partial Public Class Form1
                     Dim place As Integer = 0
                     Dim winners As New List(Of String)()
                     For i As Integer = 0 To scores.Count - 1
-                        Dim found As ListViewItem = sortView.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(row) CInt(row.SubItems(2).Text) = CInt(scores(i)))
+                        Dim found As ListViewItem = FindScoreRow(sortView, 2, scores(i))
                         sortView.Items.RemoveAt(found.Index)
                         If lastScore <> CInt(scores(i)) Then
                             lastScore = CInt(scores(i))
@@ -310,7 +310,7 @@ Partial Public Class Form1
                     Dim place As Integer = 0
                     Dim winners As New List(Of String)()
                     For i As Integer = 0 To scores.Count - 1
-                        Dim found As ListViewItem = sortView.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(row) CInt(row.SubItems(2).Text) = CInt(scores(i)))
+                        Dim found As ListViewItem = FindScoreRow(sortView, 2, scores(i))
                         sortView.Items.RemoveAt(found.Index)
                         If lastScore <> CInt(scores(i)) Then
                             lastScore = CInt(scores(i))

@@ -48,7 +48,7 @@ Partial Public Class Form1
                 For val As Integer = 0 To arrCopy.Count - 1
                     ' The match is removed from the copy so a second player with the same score is
                     ' found on the next pass instead of the first one again.
-                    Dim itm As ListViewItem = lvCopy.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(row) CInt(row.SubItems(2).Text) = CInt(arrCopy(val)))
+                    Dim itm As ListViewItem = FindScoreRow(lvCopy, 2, arrCopy(val))
                     lvCopy.Items.RemoveAt(itm.Index)
                     If oldValue <> CInt(arrCopy(val)) Then
                         oldValue = CInt(arrCopy(val))

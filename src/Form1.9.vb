@@ -660,7 +660,7 @@ Partial Public Class Form1
                         Dim currentNum As Integer = 0
                         Dim Results As New List(Of String)
                         For i = 0 To arr.Count - 1
-                            Dim item As ListViewItem = lv.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(row) CInt(row.SubItems(1).Text) = CInt(arr(i)))
+                            Dim item As ListViewItem = FindScoreRow(lv, 1, arr(i))
                             ' The matched row is removed so players with the same score are each
                             ' spoken once, rather than the first one repeatedly.
                             lv.Items.RemoveAt(item.Index)

@@ -145,6 +145,13 @@ Partial Public Class Form1
         End While
     End Sub
 
+    ''' <summary>
+    ''' The first row of the list whose given column holds the score, or Nothing when none does.
+    ''' </summary>
+    Private Function FindScoreRow(ByVal view As ListView, ByVal column As Integer, ByVal score As Object) As ListViewItem
+        Return view.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(row) CInt(row.SubItems(column).Text) = CInt(score))
+    End Function
+
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
