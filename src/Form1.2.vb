@@ -154,7 +154,7 @@ Partial Public Class Form1
         ' Recovery replaces the current list entirely with the saved file's rows.
         ListView1.Items.Clear()
         Try
-            Dim readMM As New StreamReader(Application.StartupPath & "\MasterMind.rbu")
+            Using readMM As New StreamReader(Application.StartupPath & "\MasterMind.rbu")
             Dim line As String = ""
             Dim dline As String = ""
 
@@ -185,7 +185,7 @@ Partial Public Class Form1
 
             End While
 
-            readMM.Close()
+            End Using
         Catch ex As Exception
             MessageBox.Show("Error reading file." & ex.Message)
         End Try

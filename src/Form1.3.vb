@@ -312,10 +312,9 @@ Partial Public Class Form1
         ListView1.Columns(0).Text = ("Players " & ListView1.Items.Count)
 
         Try
-            ' The file is rebuilt from the full list on every call. The path is relative to the
-            ' current directory, while btnListPlayers reads from Application.StartupPath, so both
-            ' must point to the same folder.
-            Dim Encoder As StreamWriter = File.CreateText("MasterMind.rbu")
+            ' The file is rebuilt from the full list on every call, in Application.StartupPath
+            ' where btnListPlayers reads it.
+            Dim Encoder As StreamWriter = File.CreateText(Application.StartupPath & "\MasterMind.rbu")
             Dim strRawDataLine As String = ""
             Dim strEncodedData As String = ""
             Dim i As Integer
@@ -351,7 +350,7 @@ Partial Public Class Form1
         Try
             ' Names are read aloud from the saved file rather than from ListView1, so the host
             ' hears the list as last written by btnGetRegisters.
-            Dim Encoder As New StreamReader(Application.StartupPath & "\MasterMind.rbu")
+            Using Encoder As New StreamReader(Application.StartupPath & "\MasterMind.rbu")
             Dim strReadLine As String = ""
             Dim strDecryptSpin As String = ""
             While Encoder.Peek <> -1
@@ -363,7 +362,7 @@ Partial Public Class Form1
                 DapiSpeak(x, 5000)
                 Delay(TalkDelay)
             End While
-            Encoder.Close()
+            End Using
         Catch ex As Exception
             MessageBox.Show("Error reading file." & ex.Message)
         End Try

@@ -73,8 +73,7 @@ Partial Public Class Form1
                     Ranks.Reverse()
 
                     Dim iCount As Integer = 0
-                    ' CurrentRank starts at 0, so a highest score of 0 never differs from it and
-                    ' opens no rank. Players holding that score are not listed.
+                    ' The first score always opens rank 1, even a highest score of 0.
                     Dim CurrentRank As Integer = 0
 
                     Dim WinnersList As New List(Of String)
@@ -88,7 +87,7 @@ Partial Public Class Form1
                         ' failed search leaves lv as Nothing, and the Catch below reports it.
                         listview2.Items.RemoveAt(lv.Index)
 
-                        If Not CurrentRank = CInt(Ranks(i)) Then
+                        If iCount = 0 Or Not CurrentRank = CInt(Ranks(i)) Then
                             CurrentRank = CInt(Ranks(i))
                             iCount += 1
                         End If
@@ -169,7 +168,7 @@ Partial Public Class Form1
                         Dim lv As ListViewItem = FindScoreRow(listview2, 2, Ranks(i))
                         listview2.Items.RemoveAt(lv.Index)
 
-                        If Not CurrentRank = CInt(Ranks(i)) Then
+                        If iCount = 0 Or Not CurrentRank = CInt(Ranks(i)) Then
                             CurrentRank = CInt(Ranks(i))
                             iCount += 1
                         End If
@@ -246,7 +245,7 @@ Partial Public Class Form1
                         Dim lv As ListViewItem = FindScoreRow(listview2, 2, Ranks(i))
                         listview2.Items.RemoveAt(lv.Index)
 
-                        If Not CurrentRank = CInt(Ranks(i)) Then
+                        If iCount = 0 Or Not CurrentRank = CInt(Ranks(i)) Then
                             CurrentRank = CInt(Ranks(i))
                             iCount += 1
                         End If
@@ -327,7 +326,7 @@ Partial Public Class Form1
                         Dim lv As ListViewItem = FindScoreRow(listview2, 2, Ranks(i))
                         listview2.Items.RemoveAt(lv.Index)
 
-                        If Not CurrentRank = CInt(Ranks(i)) Then
+                        If iCount = 0 Or Not CurrentRank = CInt(Ranks(i)) Then
                             CurrentRank = CInt(Ranks(i))
                             iCount += 1
                         End If
@@ -400,7 +399,7 @@ Partial Public Class Form1
                         Dim lv As ListViewItem = FindScoreRow(listview2, 2, Ranks(i))
                         listview2.Items.RemoveAt(lv.Index)
 
-                        If Not CurrentRank = CInt(Ranks(i)) Then
+                        If iCount = 0 Or Not CurrentRank = CInt(Ranks(i)) Then
                             CurrentRank = CInt(Ranks(i))
                             iCount += 1
                         End If

@@ -67,7 +67,7 @@ Partial Public Class Form1
                         ' Place goes up only when the score changes, so tied players share a
                         ' place. For example, 12, 7, 7, 5 gives places 1, 2, 2, 3, and a top-3
                         ' list then reads four players.
-                        If lastScore <> CInt(scores(i)) Then
+                        If place = 0 Or lastScore <> CInt(scores(i)) Then
                             lastScore = CInt(scores(i))
                             place += 1
                         End If
@@ -131,7 +131,7 @@ Partial Public Class Form1
                     For i As Integer = 0 To scores.Count - 1
                         Dim found As ListViewItem = FindScoreRow(sortView, 2, scores(i))
                         sortView.Items.RemoveAt(found.Index)
-                        If lastScore <> CInt(scores(i)) Then
+                        If place = 0 Or lastScore <> CInt(scores(i)) Then
                             lastScore = CInt(scores(i))
                             place += 1
                         End If
@@ -192,7 +192,7 @@ Partial Public Class Form1
                     For i As Integer = 0 To scores.Count - 1
                         Dim found As ListViewItem = FindScoreRow(sortView, 2, scores(i))
                         sortView.Items.RemoveAt(found.Index)
-                        If lastScore <> CInt(scores(i)) Then
+                        If place = 0 Or lastScore <> CInt(scores(i)) Then
                             lastScore = CInt(scores(i))
                             place += 1
                         End If
@@ -256,7 +256,7 @@ Partial Public Class Form1
                     For i As Integer = 0 To scores.Count - 1
                         Dim found As ListViewItem = FindScoreRow(sortView, 2, scores(i))
                         sortView.Items.RemoveAt(found.Index)
-                        If lastScore <> CInt(scores(i)) Then
+                        If place = 0 Or lastScore <> CInt(scores(i)) Then
                             lastScore = CInt(scores(i))
                             place += 1
                         End If
@@ -312,7 +312,7 @@ Partial Public Class Form1
                     For i As Integer = 0 To scores.Count - 1
                         Dim found As ListViewItem = FindScoreRow(sortView, 2, scores(i))
                         sortView.Items.RemoveAt(found.Index)
-                        If lastScore <> CInt(scores(i)) Then
+                        If place = 0 Or lastScore <> CInt(scores(i)) Then
                             lastScore = CInt(scores(i))
                             place += 1
                         End If
@@ -383,9 +383,9 @@ Partial Public Class Form1
         ListView1.Columns(0).Text = "Players " & ListView1.Items.Count
         Try
             Dim A As StreamWriter
-            ' The relative path resolves against the current directory. CreateText truncates any
-            ' existing file, so a failure further down leaves only what was written before it.
-            A = File.CreateText("MasterMind.rbu")
+            ' CreateText truncates any existing file, so a failure further down leaves only what
+            ' was written before it.
+            A = File.CreateText(Application.StartupPath & "\MasterMind.rbu")
             Dim playerone As String = ""
             Dim playertwo As String = ""
             Dim i As Integer

@@ -266,7 +266,7 @@ Partial Public Class Form1
         End If
     End Sub
     Public Function GetWindows(ByVal ParentWindowHandle As IntPtr) As IntPtr()
-        Dim ChildHandles As IntPtr() = Nothing
+        Dim ChildHandles As IntPtr() = {}
         Dim Count As Integer = 0
         Dim childHandle As IntPtr = GetWindow(ParentWindowHandle, GetWindowType.GW_CHILD)
         While Not childHandle.Equals(IntPtr.Zero)
@@ -361,6 +361,9 @@ Partial Public Class Form1
                         Spin = AllLine.Split(New Char() {"|"c})
                         Item1 = ListView1.Items(i)
                         If Convert.ToBoolean(Item1.SubItems(9).Text) = True Then
+                            Exit For
+                        End If
+                        If Spin.Length < 9 Then
                             Exit For
                         End If
                         If Spin(2) <> Item1.SubItems(3).Text Then

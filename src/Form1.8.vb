@@ -51,9 +51,9 @@ Partial Public Class Form1
                     ' ESPMessage no longer holds the search prefix after this line. That is
                     ' harmless only because every path below leaves the inner loop.
                     ESPMessage = DecryptSpin(SpinSend(0))
-                    ' The decrypted reply must have at least 9 fields, or IndexOutOfRangeException
-                    ' is thrown. Fields 0 to 7 map to columns 1 to 8 and field 8 maps to column
-                    ' 10, the same layout the spin is sent in.
+                    ' A decrypted reply with fewer than 9 fields is rejected below. Fields 0 to 7
+                    ' map to columns 1 to 8 and field 8 maps to column 10, the same layout the spin
+                    ' is sent in.
                     Dim ResultsSend As String() = ESPMessage.Split("|")
 
                     Dim lv As ListViewItem
@@ -63,6 +63,10 @@ Partial Public Class Form1
                     ' Convert.ToBoolean throws on any other text, including an empty cell. A
                     ' player already marked sent has further messages ignored this round.
                     If Convert.ToBoolean(lv.SubItems(9).Text) = True Then
+                        Exit For
+                    End If
+
+                    If ResultsSend.Length < 9 Then
                         Exit For
                     End If
 
@@ -159,6 +163,10 @@ Partial Public Class Form1
                         Exit For
                     End If
 
+                    If ResultsSend.Length < 9 Then
+                        Exit For
+                    End If
+
                     If ResultsSend(2) <> lv.SubItems(3).Text Then
                         Exit For
                     End If
@@ -203,7 +211,7 @@ Partial Public Class Form1
         Dim strCorrected As String = ""
         Try
             ' Creates or opens a file for writing UTF-8 encoded text.
-            Dim sw As StreamWriter = File.CreateText("MasterMind.rbu")
+            Dim sw As StreamWriter = File.CreateText(Application.StartupPath & "\MasterMind.rbu")
             ' Add text to the file. 
             strLine = ""
             strCorrected = ""
@@ -614,6 +622,7 @@ Partial Public Class Form1
 
         Try
             sr = New StreamReader(Application.StartupPath & "\MasterMind.rbu", True)
+            Using sr
             strLine = ""
             strCorrected = ""
             NoneLevel = False
@@ -644,7 +653,7 @@ Partial Public Class Form1
             End If
 
             ' close the reader
-            sr.Close()
+            End Using
         Catch ex As Exception
             MessageBox.Show("Error reading file." & ex.Message)
         End Try

@@ -664,12 +664,12 @@ Partial Public Class Form1
                             ' The matched row is removed so players with the same score are each
                             ' spoken once, rather than the first one repeatedly.
                             lv.Items.RemoveAt(item.Index)
-                            If currentNum <> CInt(arr(i)) Then
+                            If counter = 0 Or currentNum <> CInt(arr(i)) Then
                                 currentNum = CInt(arr(i))
                                 counter += 1
                             End If
-                            ' currentNum starts at 0, so entries are left out only while the
-                            ' highest score is 0; an all-zero list speaks no names.
+                            ' The first score sets counter to 1, so every entry is kept, an
+                            ' all-zero list included.
                             If counter > 0 Then
                                 Results.Add(item.SubItems(0).Text & " = " & item.SubItems(1).Text)
                             End If

@@ -99,20 +99,21 @@ Public Class RoundTests
     End Sub
 
     <Fact>
-    Public Sub CheckSendsRejectsAWrongRoundAWrongLastCharacterAndASecondResult()
+    Public Sub CheckSendsRejectsAWrongRoundAWrongLastCharacterAShortResultAndASecondResult()
         Run(Sub(form)
-                Register(form, "Ann", "Bob", "Cy")
+                Register(form, "Ann", "Bob", "Cy", "Dee")
                 NewRound(form)
                 SendResult(form, "Ann", 1, 4, 2)
                 SendResult(form, "Bob", 1, 4, 1, last:=If(Settings.LastCharacter = "a", "b", "a"))
                 SendResult(form, "Cy", 1, 4, 1)
+                Say("ESP from Dee: SpinSend|" & form.EncryptSpin("1|4|1|") & "|")
                 Click(form.btnCheckSends)
-                Assert.Equal({"False", "False", "True"}, form.ListView1.Items.Cast(Of ListViewItem)().Select(Function(item) item.SubItems(9).Text))
+                Assert.Equal({"False", "False", "True", "False"}, form.ListView1.Items.Cast(Of ListViewItem)().Select(Function(item) item.SubItems(9).Text))
                 Assert.Equal("1", Player(form, "Cy").SubItems(1).Text)
                 SendResult(form, "Cy", 1, 9, 1)
                 SendResult(form, "Ann", 1, 2, 1)
                 Click(form.btnCheckSends)
-                Assert.Equal({"2", "0", "4"}, form.ListView1.Items.Cast(Of ListViewItem)().Select(Function(item) item.SubItems(2).Text))
+                Assert.Equal({"2", "0", "4", "0"}, form.ListView1.Items.Cast(Of ListViewItem)().Select(Function(item) item.SubItems(2).Text))
             End Sub)
     End Sub
 
@@ -123,11 +124,12 @@ Public Class RoundTests
                 Settings.AutoCount = 17
                 Settings.TimerEnabled = "Yes"
                 form.Show()
-                Register(form, "Ann")
+                Register(form, "Ann", "Bob")
                 form.Timer1.Interval = 100
+                Say("ESP from Bob: SpinSend|" & form.EncryptSpin("1|6|1|") & "|")
                 NewRound(form)
                 Assert.True(WaitFor(Function() Chat().Contains("Host: * Please Send in Your Results Now *"), 3))
-                Assert.Contains("Host: Ann", Chat())
+                Assert.Contains("Host: Bob", Chat())
                 SendResult(form, "Ann", 1, 6, 1)
                 Assert.True(WaitFor(Function() form.btnNextRound.Enabled, 10))
                 Assert.Equal({"Host: * Auto Countdown 5... *", "Host: * 4 *", "Host: * 3 *", "Host: * 2 *", "Host: * 1 *",
