@@ -314,7 +314,7 @@ Partial Public Class Form1
         Try
             ' The file is rebuilt from the full list on every call, in Application.StartupPath
             ' where btnListPlayers reads it.
-            Dim Encoder As StreamWriter = File.CreateText(Application.StartupPath & "\MasterMind.rbu")
+            Dim sw As StreamWriter = File.CreateText(Application.StartupPath & "\MasterMind.rbu")
             Dim strRawDataLine As String = ""
             Dim strEncodedData As String = ""
             Dim i As Integer
@@ -326,10 +326,10 @@ Partial Public Class Form1
                 ' fields.
                 strRawDataLine = lvi.SubItems(0).Text & "|" & lvi.SubItems(1).Text & "|" & lvi.SubItems(2).Text & "|" & lvi.SubItems(3).Text & "|" & lvi.SubItems(4).Text & "|" & lvi.SubItems(5).Text & "|" & lvi.SubItems(6).Text & "|" & lvi.SubItems(7).Text & "|" & lvi.SubItems(8).Text & "|" & lvi.SubItems(9).Text & "|" & lvi.SubItems(10).Text & "|"
                 strEncodedData = EncryptSpin(strRawDataLine)
-                Encoder.WriteLine(strEncodedData)
+                sw.WriteLine(strEncodedData)
             Next i
 
-            Encoder.Close()
+            sw.Close()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try
@@ -350,11 +350,11 @@ Partial Public Class Form1
         Try
             ' Names are read aloud from the saved file rather than from ListView1, so the host
             ' hears the list as last written by btnGetRegisters.
-            Using Encoder As New StreamReader(Application.StartupPath & "\MasterMind.rbu")
+            Using sr As New StreamReader(Application.StartupPath & "\MasterMind.rbu")
             Dim strReadLine As String = ""
             Dim strDecryptSpin As String = ""
-            While Encoder.Peek <> -1
-                strReadLine = Encoder.ReadLine
+            While sr.Peek <> -1
+                strReadLine = sr.ReadLine
                 strDecryptSpin = DecryptSpin(strReadLine)
                 Dim words() As String = strDecryptSpin.Split(New Char() {"|"})
                 Dim sWord As String = words(0).ToString

@@ -208,13 +208,13 @@ Partial Public Class Form1
 
         Dim lvi As ListViewItem
         Dim strLine As String = ""
-        Dim strCorrected As String = ""
+        Dim strEncrypted As String = ""
         Try
             ' Creates or opens a file for writing UTF-8 encoded text.
             Dim sw As StreamWriter = File.CreateText(Application.StartupPath & "\MasterMind.rbu")
             ' Add text to the file. 
             strLine = ""
-            strCorrected = ""
+            strEncrypted = ""
             For i As Integer = 0 To ListView1.Items.Count - 1
 
                 lvi = ListView1.Items.Item(i)
@@ -224,9 +224,9 @@ Partial Public Class Form1
                             "|" & lvi.SubItems(6).Text & "|" & lvi.SubItems(7).Text & "|" & lvi.SubItems(8).Text & "|" & lvi.SubItems(9).Text & "|" & lvi.SubItems(10).Text & "|"
 
                 'SubItems(9) = HostOverride    SubItems(10) = LastCharacter
-                strCorrected = EncryptSpin(strLine)
+                strEncrypted = EncryptSpin(strLine)
 
-                sw.WriteLine(strCorrected)
+                sw.WriteLine(strEncrypted)
 
             Next
 
@@ -399,11 +399,11 @@ Partial Public Class Form1
 
         For Each lvi In ListView1.SelectedItems
 
-            Dim LastMessage, Question As String
+            Dim Caption, Question As String
 
             Question = "Are you sure you want to ReSend Spin to " & lvi.Text & "?"
-            LastMessage = ("ReSend Spin to Selected Player?")
-            Dim result1 = MessageBox.Show(Question, LastMessage, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            Caption = ("ReSend Spin to Selected Player?")
+            Dim result1 = MessageBox.Show(Question, Caption, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If result1 = DialogResult.Yes Then
 
                 Dim Spin As String = "Spin|"
@@ -572,11 +572,11 @@ Partial Public Class Form1
 
         For Each lvi In ListView1.SelectedItems
 
-            Dim LastMessage, Question As String
+            Dim Caption, Question As String
 
             Question = "Are you sure you want to Override " & lvi.Text & "?"
-            LastMessage = "Override Selected Player?"
-            Dim result1 = MessageBox.Show(Question, LastMessage, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            Caption = "Override Selected Player?"
+            Dim result1 = MessageBox.Show(Question, Caption, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If result1 = DialogResult.Yes Then
                 Delay(TalkDelay)
                 DapiSpeak("Host Overrides Check Sends", 5000)
@@ -608,7 +608,7 @@ Partial Public Class Form1
         End If
 
         Dim SpinLevel As String
-        Dim NoneLevel As Boolean
+        Dim LevelFound As Boolean
 
 
         DapiSpeak("The Following Players got a Level for Round " & eachRound & "... ", 5000)
@@ -616,7 +616,7 @@ Partial Public Class Form1
 
         Dim sr As StreamReader
         Dim strLine As String = ""
-        Dim strCorrected As String = ""
+        Dim strDecrypted As String = ""
         Dim parsed As String()
         Dim item As String
 
@@ -624,21 +624,21 @@ Partial Public Class Form1
             sr = New StreamReader(Application.StartupPath & "\MasterMind.rbu", True)
             Using sr
             strLine = ""
-            strCorrected = ""
-            NoneLevel = False
+            strDecrypted = ""
+            LevelFound = False
             Do While sr.Peek <> -1
 
                 strLine = sr.ReadLine()
-                strCorrected = DecryptSpin(strLine)
+                strDecrypted = DecryptSpin(strLine)
 
-                parsed = strCorrected.Split("|")
+                parsed = strDecrypted.Split("|")
                 item = parsed(0).ToString
                 SpinLevel = parsed(8).ToString
 
                 If SpinLevel = "Y" Then
 
-                    ' NoneLevel becomes True once any player has the "Y" flag.
-                    NoneLevel = True
+                    ' LevelFound becomes True once any player has the "Y" flag.
+                    LevelFound = True
                     DapiSpeak(item, 5000)
 
                     Delay(TalkDelay)
@@ -647,7 +647,7 @@ Partial Public Class Form1
 
             Loop
 
-            If NoneLevel = False Then
+            If LevelFound = False Then
                 DapiSpeak("* No Player got a Level this Round *", 5000)
                 Delay(TalkDelay)
             End If

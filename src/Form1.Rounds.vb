@@ -248,9 +248,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub TimerCancelESPMail_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerCancelESPMail.Tick
-        Dim Notepad As IntPtr = FindWindow(Nothing, "ESP Mail")
-        If Not Notepad = Nothing Then
-            For Each WinHandle In GetWindows(Notepad)
+        Dim ESPMailWindow As IntPtr = FindWindow(Nothing, "ESP Mail")
+        If Not ESPMailWindow = Nothing Then
+            For Each WinHandle In GetWindows(ESPMailWindow)
                 Dim Title As String = GetWindowText(WinHandle)
                 If Title = "Cancel" Then
                     SendMessage(WinHandle, WM_LBUTTONDOWN, IntPtr.Zero, Nothing)

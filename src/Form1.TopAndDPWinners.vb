@@ -382,25 +382,25 @@ Partial Public Class Form1
         ' The first column header shows how many players remain, e.g. "Players 11".
         ListView1.Columns(0).Text = "Players " & ListView1.Items.Count
         Try
-            Dim A As StreamWriter
+            Dim sw As StreamWriter
             ' CreateText truncates any existing file, so a failure further down leaves only what
             ' was written before it.
-            A = File.CreateText(Application.StartupPath & "\MasterMind.rbu")
-            Dim playerone As String = ""
-            Dim playertwo As String = ""
+            sw = File.CreateText(Application.StartupPath & "\MasterMind.rbu")
+            Dim strLine As String = ""
+            Dim strEncrypted As String = ""
             Dim i As Integer
             ' The whole remaining roster is written, not only the changes.
             For i = 0 To ListView1.Items.Count - 1
                 Dim itm As ListViewItem = ListView1.Items(i)
                 ' Every item needs sub-items 0 to 10; fewer makes this line throw. Each field,
                 ' including the last, is followed by "|".
-                playerone = (itm.SubItems(0).Text & "|" & itm.SubItems(1).Text & "|" & itm.SubItems(2).Text & "|" & itm.SubItems(3).Text & "|" & itm.SubItems(4).Text & "|" & itm.SubItems(5).Text & "|" & itm.SubItems(6).Text & "|" & itm.SubItems(7).Text & "|" & itm.SubItems(8).Text & "|" & itm.SubItems(9).Text & "|" & itm.SubItems(10).Text & "|")
+                strLine = (itm.SubItems(0).Text & "|" & itm.SubItems(1).Text & "|" & itm.SubItems(2).Text & "|" & itm.SubItems(3).Text & "|" & itm.SubItems(4).Text & "|" & itm.SubItems(5).Text & "|" & itm.SubItems(6).Text & "|" & itm.SubItems(7).Text & "|" & itm.SubItems(8).Text & "|" & itm.SubItems(9).Text & "|" & itm.SubItems(10).Text & "|")
                 ' Each player is encoded as its own line, so one line corresponds to one player.
-                playertwo = EncryptSpin(playerone)
-                A.WriteLine(playertwo)
+                strEncrypted = EncryptSpin(strLine)
+                sw.WriteLine(strEncrypted)
             Next i
             ' Closing flushes the buffered lines to the file.
-            A.Close()
+            sw.Close()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         End Try

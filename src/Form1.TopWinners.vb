@@ -46,7 +46,7 @@ Partial Public Class Form1
                     ' This is a scratch copy of the rows, so the removals below never touch
                     ' ListView1. Each row is cloned because a ListViewItem cannot belong to two
                     ' ListViews at once.
-                    Dim listview2 As New ListView
+                    Dim sortView As New ListView
                     ' This maps each score to the number of players holding it. A count above 1
                     ' marks that score as a tie when it is spoken.
                     Dim WinnerDictionary As New Dictionary(Of Integer, Integer)
@@ -56,7 +56,7 @@ Partial Public Class Form1
                         ' ends this branch in the Catch, after the heading has already been
                         ' spoken.
                         Ranks.Add(CInt(li.SubItems(2).Text))
-                        listview2.Items.Add(li.Clone)
+                        sortView.Items.Add(li.Clone)
 
                         If WinnerDictionary.ContainsKey(CInt(li.SubItems(2).Text)) Then
                             Dim winnertally As Integer = WinnerDictionary(CInt(li.SubItems(2).Text))
@@ -81,11 +81,11 @@ Partial Public Class Form1
                     ' give ranks 1, 1, 2, 3, so a top 3 readout lists four players. The loop runs
                     ' over every score, but rows past the last kept rank add nothing.
                     For i As Integer = 0 To Ranks.Count - 1
-                        Dim lv As ListViewItem = FindScoreRow(listview2, 2, Ranks(i))
+                        Dim lv As ListViewItem = FindScoreRow(sortView, 2, Ranks(i))
                         ' Each match is removed from the copy, so it cannot be returned again and
                         ' the next search for a repeated score moves on to another player. A
                         ' failed search leaves lv as Nothing, and the Catch below reports it.
-                        listview2.Items.RemoveAt(lv.Index)
+                        sortView.Items.RemoveAt(lv.Index)
 
                         If iCount = 0 Or Not CurrentRank = CInt(Ranks(i)) Then
                             CurrentRank = CInt(Ranks(i))
@@ -140,12 +140,12 @@ Partial Public Class Form1
 
                 Try
                     Dim Ranks As New ArrayList
-                    Dim listview2 As New ListView
+                    Dim sortView As New ListView
                     Dim WinnerDictionary As New Dictionary(Of Integer, Integer)
 
                     For Each li As ListViewItem In ListView1.Items
                         Ranks.Add(CInt(li.SubItems(2).Text))
-                        listview2.Items.Add(li.Clone)
+                        sortView.Items.Add(li.Clone)
 
                         If WinnerDictionary.ContainsKey(CInt(li.SubItems(2).Text)) Then
                             Dim winnertally As Integer = WinnerDictionary(CInt(li.SubItems(2).Text))
@@ -165,8 +165,8 @@ Partial Public Class Form1
 
                     Dim WinnersList As New List(Of String)
                     For i As Integer = 0 To Ranks.Count - 1
-                        Dim lv As ListViewItem = FindScoreRow(listview2, 2, Ranks(i))
-                        listview2.Items.RemoveAt(lv.Index)
+                        Dim lv As ListViewItem = FindScoreRow(sortView, 2, Ranks(i))
+                        sortView.Items.RemoveAt(lv.Index)
 
                         If iCount = 0 Or Not CurrentRank = CInt(Ranks(i)) Then
                             CurrentRank = CInt(Ranks(i))
@@ -219,12 +219,12 @@ Partial Public Class Form1
 
                 Try
                     Dim Ranks As New ArrayList
-                    Dim listview2 As New ListView
+                    Dim sortView As New ListView
                     Dim WinnerDictionary As New Dictionary(Of Integer, Integer)
 
                     For Each li As ListViewItem In ListView1.Items
                         Ranks.Add(CInt(li.SubItems(2).Text))
-                        listview2.Items.Add(li.Clone)
+                        sortView.Items.Add(li.Clone)
                         If WinnerDictionary.ContainsKey(CInt(li.SubItems(2).Text)) Then
                             Dim winnertally As Integer = WinnerDictionary(CInt(li.SubItems(2).Text))
                             winnertally += 1
@@ -242,8 +242,8 @@ Partial Public Class Form1
 
                     Dim WinnersList As New List(Of String)
                     For i As Integer = 0 To Ranks.Count - 1
-                        Dim lv As ListViewItem = FindScoreRow(listview2, 2, Ranks(i))
-                        listview2.Items.RemoveAt(lv.Index)
+                        Dim lv As ListViewItem = FindScoreRow(sortView, 2, Ranks(i))
+                        sortView.Items.RemoveAt(lv.Index)
 
                         If iCount = 0 Or Not CurrentRank = CInt(Ranks(i)) Then
                             CurrentRank = CInt(Ranks(i))
@@ -299,12 +299,12 @@ Partial Public Class Form1
 
                 Try
                     Dim Ranks As New ArrayList
-                    Dim listview2 As New ListView
+                    Dim sortView As New ListView
                     Dim WinnerDictionary As New Dictionary(Of Integer, Integer)
 
                     For Each li As ListViewItem In ListView1.Items
                         Ranks.Add(CInt(li.SubItems(2).Text))
-                        listview2.Items.Add(li.Clone)
+                        sortView.Items.Add(li.Clone)
 
                         If WinnerDictionary.ContainsKey(CInt(li.SubItems(2).Text)) Then
                             Dim winnertally As Integer = WinnerDictionary(CInt(li.SubItems(2).Text))
@@ -323,8 +323,8 @@ Partial Public Class Form1
 
                     Dim WinnersList As New List(Of String)
                     For i As Integer = 0 To Ranks.Count - 1
-                        Dim lv As ListViewItem = FindScoreRow(listview2, 2, Ranks(i))
-                        listview2.Items.RemoveAt(lv.Index)
+                        Dim lv As ListViewItem = FindScoreRow(sortView, 2, Ranks(i))
+                        sortView.Items.RemoveAt(lv.Index)
 
                         If iCount = 0 Or Not CurrentRank = CInt(Ranks(i)) Then
                             CurrentRank = CInt(Ranks(i))
@@ -371,12 +371,12 @@ Partial Public Class Form1
 
                 Try
                     Dim Ranks As New ArrayList
-                    Dim listview2 As New ListView
+                    Dim sortView As New ListView
                     Dim WinnerDictionary As New Dictionary(Of Integer, Integer)
 
                     For Each li As ListViewItem In ListView1.Items
                         Ranks.Add(CInt(li.SubItems(2).Text))
-                        listview2.Items.Add(li.Clone)
+                        sortView.Items.Add(li.Clone)
 
                         If WinnerDictionary.ContainsKey(CInt(li.SubItems(2).Text)) Then
                             Dim winnertally As Integer = WinnerDictionary(CInt(li.SubItems(2).Text))
@@ -396,8 +396,8 @@ Partial Public Class Form1
 
                     Dim WinnersList As New List(Of String)
                     For i As Integer = 0 To Ranks.Count - 1
-                        Dim lv As ListViewItem = FindScoreRow(listview2, 2, Ranks(i))
-                        listview2.Items.RemoveAt(lv.Index)
+                        Dim lv As ListViewItem = FindScoreRow(sortView, 2, Ranks(i))
+                        sortView.Items.RemoveAt(lv.Index)
 
                         If iCount = 0 Or Not CurrentRank = CInt(Ranks(i)) Then
                             CurrentRank = CInt(Ranks(i))
