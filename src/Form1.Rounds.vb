@@ -255,7 +255,7 @@ Partial Public Class Form1
                 If Title = "Cancel" Then
                     SendMessage(WinHandle, WM_LBUTTONDOWN, IntPtr.Zero, Nothing)
                     SendMessage(WinHandle, WM_LBUTTONUP, IntPtr.Zero, Nothing)
-                    SendMessage(WinHandle, &HF3, 1, 0)
+                    SendMessage(WinHandle, BM_SETSTATE, 1, 0)
                     PostMessage(WinHandle, WM_LBUTTONDOWN, 0, (1 << 16) + 1)
                     PostMessage(WinHandle, WM_LBUTTONUP, 0, (1 << 16) + 1)
                     TimerCancelESPMail.Enabled = False
@@ -278,11 +278,9 @@ Partial Public Class Form1
         Return ChildHandles
     End Function
     Public Function GetWindowText(ByVal WindowHandle As IntPtr) As String
-        Dim WM_GETTEXTLENGTH = &HE
-        Dim WM_GETTEXT = &HD
         Dim Length As Integer = SendMessage(WindowHandle, WM_GETTEXTLENGTH, IntPtr.Zero, Nothing)
         Dim Text As New System.Text.StringBuilder(Length + 1)
-        Dim A As IntPtr = SendMessage(WindowHandle, WM_GETTEXT, (Length + 1), Text)
+        SendMessage(WindowHandle, WM_GETTEXT, Length + 1, Text)
         Return Text.ToString()
     End Function
     Private Sub GameSettingsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GameSettingsToolStripMenuItem.Click
