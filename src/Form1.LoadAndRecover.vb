@@ -167,20 +167,20 @@ Partial Public Class Form1
 
                 Dim row As New ListViewItem
                 Dim spin As String() = dline.Split("|"c)
-                row.Text = spin(0).ToString
-                row.SubItems.Add(spin(1).ToString)
-                row.SubItems.Add(spin(2).ToString)
-                row.SubItems.Add(spin(3).ToString)
+                row.Text = spin(0)
+                row.SubItems.Add(spin(1))
+                row.SubItems.Add(spin(2))
+                row.SubItems.Add(spin(3))
                 ' Field 3 is the round number. Every line overwrites the label, so the last line
                 ' in the file sets the round.
-                lblRound.Text = spin(3).ToString
-                row.SubItems.Add(spin(4).ToString)
-                row.SubItems.Add(spin(5).ToString)
-                row.SubItems.Add(spin(6).ToString)
-                row.SubItems.Add(spin(7).ToString)
-                row.SubItems.Add(spin(8).ToString)
-                row.SubItems.Add(spin(9).ToString)
-                row.SubItems.Add(spin(10).ToString)
+                lblRound.Text = spin(3)
+                row.SubItems.Add(spin(4))
+                row.SubItems.Add(spin(5))
+                row.SubItems.Add(spin(6))
+                row.SubItems.Add(spin(7))
+                row.SubItems.Add(spin(8))
+                row.SubItems.Add(spin(9))
+                row.SubItems.Add(spin(10))
                 ListView1.Items.Add(row)
 
             End While

@@ -102,7 +102,7 @@ Partial Public Class Form1
                 ' The speaker name is the text before the first colon. A name that itself contains
                 ' a colon is cut short there.
                 Dim words() As String = sl.Split(New Char() {":"})
-                Dim sWord As String = words(0).Substring(0)
+                Dim sWord As String = words(0)
 
                 Dim found As Boolean = False
 
@@ -155,7 +155,7 @@ Partial Public Class Form1
             Dim k As Integer = sl.IndexOf("** Welcome to the Game of Master Mind **")
             If k <> -1 Then
                 Dim words() As String = sl.Split(New Char() {":"})
-                Dim sWord As String = words(0).Substring(0)
+                Dim sWord As String = words(0)
 
                 Dim found As Boolean = False
 
@@ -205,7 +205,7 @@ Partial Public Class Form1
             Dim k As Integer = sl.IndexOf("** Welcome to the Game of Master Mind **")
             If k <> -1 Then
                 Dim words() As String = sl.Split(New Char() {":"})
-                Dim sWord As String = words(0).Substring(0)
+                Dim sWord As String = words(0)
 
                 Dim found As Boolean = False
 
@@ -299,10 +299,9 @@ Partial Public Class Form1
                     ' With Sorting set to Ascending, the new row is placed in name order, so row
                     ' indices shift and the file is written alphabetically.
                     ListView1.Items.Add(item)
-                    Dim z As String = "Registration received! ³"
                     ' Only newly added players receive the private confirmation, so repeated
                     ' requests are not answered again.
-                    DapiESP(sWord, z, 5000)
+                    DapiESP(sWord, "Registration received! ³", 5000)
                     Delay(ESPDelay)
                 End If
             End If
@@ -357,9 +356,8 @@ Partial Public Class Form1
                 strReadLine = sr.ReadLine
                 strDecryptSpin = DecryptSpin(strReadLine)
                 Dim words() As String = strDecryptSpin.Split(New Char() {"|"})
-                Dim sWord As String = words(0).ToString
-                Dim x As String = sWord
-                DapiSpeak(x, 5000)
+                Dim sWord As String = words(0)
+                DapiSpeak(sWord, 5000)
                 Delay(TalkDelay)
             End While
             End Using
@@ -372,11 +370,8 @@ Partial Public Class Form1
         DapiSpeak(s, 5000)
         Delay(TalkDelay)
 
-        Dim itemnumber As Integer
-        itemnumber = ListView1.Items.Count
-
         ' The count comes from ListView1, not from the number of lines read from the file.
-        s = "Number of Players is " & itemnumber
+        s = "Number of Players is " & ListView1.Items.Count
         DapiSpeak(s, 5000)
     End Sub
 
@@ -393,8 +388,7 @@ Partial Public Class Form1
             If strLine Is Nothing Then
                 Exit While
             Else
-                Dim s As String = strLine
-                DapiSpeak(s, 5000)
+                DapiSpeak(strLine, 5000)
                 Delay(TalkDelay)
             End If
         End While
@@ -410,8 +404,7 @@ Partial Public Class Form1
             If strLine Is Nothing Then
                 Exit While
             Else
-                Dim s As String = strLine
-                DapiSpeak(s, 5000)
+                DapiSpeak(strLine, 5000)
                 Delay(TalkDelay)
             End If
         End While
@@ -427,8 +420,7 @@ Partial Public Class Form1
             If strLine Is Nothing Then
                 Exit While
             Else
-                Dim s As String = strLine
-                DapiSpeak(s, 5000)
+                DapiSpeak(strLine, 5000)
                 Delay(TalkDelay)
             End If
         End While
@@ -444,8 +436,7 @@ Partial Public Class Form1
             If strLine Is Nothing Then
                 Exit While
             Else
-                Dim s As String = strLine
-                DapiSpeak(s, 5000)
+                DapiSpeak(strLine, 5000)
                 Delay(TalkDelay)
             End If
         End While
@@ -461,8 +452,7 @@ Partial Public Class Form1
             If strLine Is Nothing Then
                 Exit While
             Else
-                Dim s As String = strLine
-                DapiSpeak(s, 5000)
+                DapiSpeak(strLine, 5000)
                 Delay(TalkDelay)
             End If
         End While
@@ -478,8 +468,7 @@ Partial Public Class Form1
             If strLine Is Nothing Then
                 Exit While
             Else
-                Dim s As String = strLine
-                DapiSpeak(s, 5000)
+                DapiSpeak(strLine, 5000)
                 Delay(TalkDelay)
             End If
         End While
@@ -495,8 +484,7 @@ Partial Public Class Form1
             If strLine Is Nothing Then
                 Exit While
             Else
-                Dim s As String = strLine
-                DapiSpeak(s, 5000)
+                DapiSpeak(strLine, 5000)
                 Delay(TalkDelay)
             End If
         End While
@@ -512,8 +500,7 @@ Partial Public Class Form1
             If strLine Is Nothing Then
                 Exit While
             Else
-                Dim s As String = strLine
-                DapiSpeak(s, 5000)
+                DapiSpeak(strLine, 5000)
                 Delay(TalkDelay)
             End If
         End While
@@ -529,8 +516,7 @@ Partial Public Class Form1
             If strLine Is Nothing Then
                 Exit While
             Else
-                Dim s As String = strLine
-                DapiSpeak(s, 5000)
+                DapiSpeak(strLine, 5000)
                 Delay(TalkDelay)
             End If
         End While

@@ -25,9 +25,6 @@ Partial Public Class Form1
 
         RichTextBox1.Text = DapiGetText(buffer, Len(buffer), 5000)
 
-        Dim Spinsent As Integer = 0
-        Dim NoSearchSent As Integer = 0
-        Dim foundhost As Boolean = False
 
         For x = 0 To ListView1.Items.Count - 1
 
@@ -39,14 +36,10 @@ Partial Public Class Form1
             For i = RichTextBox1.Lines.Length - 1 To 0 Step -1
 
                 Dim line As String = RichTextBox1.Lines(i)
-                If line.Contains("** Get Your Gems for Round " & eachRound & " and Send in Your Results **") Then
-                    foundhost = True
-                End If
                 'Exit For If Username Is Found Before Reaching Any Other Prompts
                 If line.StartsWith(ESPMessage) Then
                     'Get ESP Message
                     Dim SpinSend As String() = line.Substring(ESPMessage.Length).Split("|")
-                    Spinsent += 1
 
                     ' ESPMessage no longer holds the search prefix after this line. That is
                     ' harmless only because every path below leaves the inner loop.
@@ -133,9 +126,6 @@ Partial Public Class Form1
 
         RichTextBox1.Text = DapiGetText(buffer, Len(buffer), 5000)
 
-        Dim Spinsent As Integer = 0
-        Dim NoSearchSent As Integer = 0
-        Dim foundhost As Boolean = False
 
         For x = 0 To ListView1.Items.Count - 1
 
@@ -144,14 +134,10 @@ Partial Public Class Form1
             For i = RichTextBox1.Lines.Length - 1 To 0 Step -1
 
                 Dim line As String = RichTextBox1.Lines(i)
-                If line.Contains("** Get Your Gems for Round " & eachRound & " and Send in Your Results **") Then
-                    foundhost = True
-                End If
                 'Exit For If Username Is Found Before Reaching Any Other Prompts
                 If line.StartsWith(ESPMessage) Then
                     'Get ESP Message
                     Dim SpinSend As String() = line.Substring(ESPMessage.Length).Split("|")
-                    Spinsent += 1
 
                     ESPMessage = DecryptSpin(SpinSend(0))
                     Dim ResultsSend As String() = ESPMessage.Split("|")
@@ -632,8 +618,8 @@ Partial Public Class Form1
                 strDecrypted = DecryptSpin(strLine)
 
                 parsed = strDecrypted.Split("|")
-                item = parsed(0).ToString
-                SpinLevel = parsed(8).ToString
+                item = parsed(0)
+                SpinLevel = parsed(8)
 
                 If SpinLevel = "Y" Then
 

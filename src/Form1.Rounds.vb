@@ -330,29 +330,20 @@ Partial Public Class Form1
             result5 = MessageBox.Show(message5, caption5, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Else
             Dim i, j As Integer
-            Dim RBuf As Object = New [String](vbNullChar, 32678)
-            RichTextBox1.Text = DapiGetText(CStr(RBuf), Len(RBuf), 5000)
+            Dim RBuf As String = New String(vbNullChar, 32678)
+            RichTextBox1.Text = DapiGetText(RBuf, Len(RBuf), 5000)
             Dim CurrentName As String
-            Dim GoodName As Boolean
             Dim aSpin As String
             Dim AllLine As String
             Dim SpinString As String
             Dim Items() As String
             Dim Spin() As String
             Dim Item1 As ListViewItem
-            Dim sends = 0
-            Dim cnt2 = 0
-            GoodName = False
             For i = 0 To ListView1.Items.Count - 1
                 CurrentName = "ESP from " & ListView1.Items(i).SubItems(0).Text & ": SpinSend|"
                 For j = RichTextBox1.Lines.Length - 1 To 0 Step -1
                     aSpin = RichTextBox1.Lines(j)
-                    '** Get Your Gems for Round **
-                    If aSpin.Contains("** Get Your Gems for Round " & eachRound & " and Send in Your Results **") Then
-                        GoodName = True
-                    End If
                     If aSpin.StartsWith(CurrentName) Then
-                        sends = sends + 1
                         SpinString = aSpin.Substring(CurrentName.Length)
                         Items = SpinString.Split(New Char() {"|"c})
                         AllLine = DecryptSpin(Items(0))

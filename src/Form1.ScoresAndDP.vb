@@ -63,10 +63,10 @@ Partial Public Class Form1
                     Dim temp() As String = strval.Split("=")
                     Dim holder As Integer = tieIndicator(CInt(temp(1).Trim()))
                     If holder > 1 Then
-                        DapiSpeak((strval + "  tie"), CInt(5000))
+                        DapiSpeak((strval + "  tie"), 5000)
                         Delay(TalkDelay)
                     Else
-                        DapiSpeak(strval, CInt(5000))
+                        DapiSpeak(strval, 5000)
                         Delay(TalkDelay)
                     End If
                 Next
@@ -110,7 +110,7 @@ Partial Public Class Form1
                 x = rnd.Next(0, names.Count)
                 str = names(x)
                 data = str.Split("|")
-                dpwin = data(0).Substring(0)
+                dpwin = data(0)
 
                 ' The winner is stored in the settings before the announcement, so the winners
                 ' list is kept even if the speech calls fail.
@@ -201,8 +201,7 @@ Partial Public Class Form1
             sb.Append(Chr(lstNumbers(ind)))
         Next
 
-        Dim last As String = sb.ToString()
-        My.Settings.LastCharacter = last
+        My.Settings.LastCharacter = sb.ToString()
         My.Settings.Save()
 
     End Sub
