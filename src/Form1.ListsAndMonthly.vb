@@ -18,8 +18,7 @@ Partial Public Class Form1
         If ListView1.Items.Count = 0 Then      'Checks to see if there are any players on the list
             Dim DialogMessage1 As String = "No players in the list!"
             Dim DialogTitle1 As String = "Players not found!"
-            Dim Dialogbox1 As DialogResult
-            Dialogbox1 = MessageBox.Show(DialogMessage1, DialogTitle1, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(DialogMessage1, DialogTitle1, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Else
             Dim spoken1 As String
 
@@ -102,8 +101,7 @@ Partial Public Class Form1
         If ListView1.Items.Count = 0 Then      'Checks to see if there are any players on the list
             Dim DialogMessage1 As String = "No players in the list!"
             Dim DialogTitle1 As String = "Players not found!"
-            Dim Dialogbox1 As DialogResult
-            Dialogbox1 = MessageBox.Show(DialogMessage1, DialogTitle1, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(DialogMessage1, DialogTitle1, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Else
             Dim spoken1 As String
 
@@ -185,8 +183,7 @@ Partial Public Class Form1
         If ListView1.Items.Count = 0 Then      'Checks to see if there are any players on the list
             Dim DialogMessage1 As String = "No players in the list!"
             Dim DialogTitle1 As String = "Players not found!"
-            Dim Dialogbox1 As DialogResult
-            Dialogbox1 = MessageBox.Show(DialogMessage1, DialogTitle1, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(DialogMessage1, DialogTitle1, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Else
 
             'let the HOST now what LEVELS have been won
@@ -345,8 +342,7 @@ Partial Public Class Form1
             Else
                 Dim DialogMessage1 As String = "Auto Countdown must be enabled to pause and resume!"
                 Dim DialogTitle1 As String = "Auto Countdown Not Enabled!"
-                Dim Dialogbox1 As DialogResult
-                Dialogbox1 = MessageBox.Show(DialogMessage1, DialogTitle1, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show(DialogMessage1, DialogTitle1, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         Else
             timeFt = "* Pause Not Allowed During Last 5 Seconds *"
@@ -624,8 +620,7 @@ Partial Public Class Form1
             If ListView2.Items.Count = 0 Then      'Checks to see if there are any players on the monthly list
                 Dim DialogMessage1 As String = "No scores have been added to Monthly!"
                 Dim DialogTitle1 As String = "No scores found!"
-                Dim Dialogbox1 As DialogResult
-                Dialogbox1 = MessageBox.Show(DialogMessage1, DialogTitle1, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show(DialogMessage1, DialogTitle1, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Else
                 ' TopNumPlayers only gates the announcement: at zero or below, nothing is spoken.
                 If My.Settings.TopNumPlayers > 0 Then
@@ -704,8 +699,7 @@ Partial Public Class Form1
         Else
             Dim DialogMessage1 As String = "Monthly file does not exist or scores have been deleted."
             Dim DialogTitle1 As String = "Monthly Scores not found!"
-            Dim Dialogbox1 As DialogResult
-            Dialogbox1 = MessageBox.Show(DialogMessage1, DialogTitle1, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(DialogMessage1, DialogTitle1, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
     End Sub
 

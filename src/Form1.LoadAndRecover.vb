@@ -89,8 +89,7 @@ Partial Public Class Form1
             Dim Message = "World Client is not running!"
             Dim Caption = "World Client not found!"
             Dim buttons = MessageBoxButtons.OK
-            Dim result As DialogResult
-            result = MessageBox.Show(Message, Caption, buttons, MessageBoxIcon.Warning)
+            MessageBox.Show(Message, Caption, buttons, MessageBoxIcon.Warning)
 
             ' FormClosing checks this flag to skip the exit prompt and the settings save, because
             ' nothing was loaded.

@@ -339,7 +339,7 @@ Partial Public Class Form1
         ESPDelay = My.Settings.ESPDelay
         ' An empty list stops here, before anything is spoken.
         If ListView1.Items.Count = 0 Then
-            Dim resultError As DialogResult = MessageBox.Show("No players in the list!", "Players not found!", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show("No players in the list!", "Players not found!", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
         Dim s As String = "Players on the List... "

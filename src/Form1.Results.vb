@@ -15,7 +15,7 @@ Partial Public Class Form1
             Dim title As String
             message = "No players in the list!"
             title = "Players not found!"
-            Dim result = MessageBox.Show(message, title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show(message, title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
 
@@ -24,7 +24,6 @@ Partial Public Class Form1
         ' get text from VirtualZ
 
         RichTextBox1.Text = DapiGetText(buffer, Len(buffer), 5000)
-
 
         For x = 0 To ListView1.Items.Count - 1
 
@@ -116,7 +115,7 @@ Partial Public Class Form1
             Dim title As String
             message = "No players in the list!"
             title = "Players not found!"
-            Dim result = MessageBox.Show(message, title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show(message, title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
 
@@ -125,7 +124,6 @@ Partial Public Class Form1
         ' get text from VirtualZ
 
         RichTextBox1.Text = DapiGetText(buffer, Len(buffer), 5000)
-
 
         For x = 0 To ListView1.Items.Count - 1
 
@@ -377,7 +375,7 @@ Partial Public Class Form1
             Dim title As String
             message = "No Player is Selected to ReSend Spin!"
             title = "No Selected Player!"
-            Dim result = MessageBox.Show(message, title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show(message, title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
 
@@ -526,7 +524,7 @@ Partial Public Class Form1
             Dim title As String
             message = "No Player is Selected!"
             title = "No Selected Player!"
-            Dim result = MessageBox.Show(message, title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show(message, title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
 
@@ -550,7 +548,7 @@ Partial Public Class Form1
             Dim title As String
             message = "No Player is Selected to Override!"
             title = "No Selected Player to Override!"
-            Dim result = MessageBox.Show(message, title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show(message, title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
 
@@ -589,7 +587,7 @@ Partial Public Class Form1
             Dim title As String
             message = "No players in the list!"
             title = "Players not found!"
-            Dim result = MessageBox.Show(message, title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show(message, title, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
 

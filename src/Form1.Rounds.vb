@@ -133,8 +133,7 @@ Partial Public Class Form1
                     Dim message5, caption5 As String
                     message5 = "No players in the list!"
                     caption5 = "Players not found!"
-                    Dim result5 As DialogResult
-                    result5 = MessageBox.Show(message5, caption5, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    MessageBox.Show(message5, caption5, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Else
                     Dim i As Integer
                     Dim mySpin As String
@@ -326,8 +325,7 @@ Partial Public Class Form1
             Dim message5, caption5 As String
             message5 = "No players in the list!"
             caption5 = "Players not found!"
-            Dim result5 As DialogResult
-            result5 = MessageBox.Show(message5, caption5, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(message5, caption5, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Else
             Dim i, j As Integer
             Dim RBuf As String = New String(vbNullChar, 32678)

@@ -14,7 +14,7 @@ Partial Public Class Form1
         If ListView1.Items.Count = 0 Then
             Dim MbText As String = "No players in the list!"
             Dim MbTitle As String = "Players not found!"
-            Dim res As DialogResult = MessageBox.Show(MbText, MbTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(MbText, MbTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Else
             DapiSpeak("Total Points... ", 5000)
             Delay(TalkDelay)
@@ -86,7 +86,7 @@ Partial Public Class Form1
         If ListView1.Items.Count = 0 Then
             Dim MbText As String = "No players in the list to call!"
             Dim MbTitle As String = "Players not found!"
-            Dim res As DialogResult = MessageBox.Show(MbText, MbTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(MbText, MbTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Else
             Dim val As Integer
             Dim item As ListViewItem
@@ -149,7 +149,7 @@ Partial Public Class Form1
         If list.count = 0 Then
             Dim MbText As String = "No players have been called!"
             Dim MbTitle As String = "Players not found!"
-            Dim res As DialogResult = MessageBox.Show(MbText, MbTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(MbText, MbTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Else
             DapiSpeak("The DP Winners are... ", 5000)
             Delay(TalkDelay)

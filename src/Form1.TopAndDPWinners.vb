@@ -21,7 +21,7 @@ Partial Public Class Form1
         If ListView1.Items.Count = 0 Then
             Dim message As String = "No players in the list!"
             Dim caption As String = "Players not found!"
-            Dim result As DialogResult = MessageBox.Show(message, caption, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(message, caption, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Else
             If My.Settings.TopNumPlayers = 3 Then
                 DapiSpeak("The Top " & My.Settings.TopNumPlayers & " Winners are... ", 5000)
@@ -342,7 +342,7 @@ Partial Public Class Form1
             If list.count = 0 Then
                 Dim message As String = "No players have been called!"
                 Dim caption As String = "Players not found!"
-                Dim result As DialogResult = MessageBox.Show(message, caption, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show(message, caption, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Else
                 DapiSpeak("The DP Winners are... ", 5000)
                 Delay(TalkDelay)
@@ -363,7 +363,7 @@ Partial Public Class Form1
         If ListView1.SelectedItems.Count < 1 Then
             Dim message As String = "No player is selected to delete!"
             Dim caption As String = "No Selected Player!"
-            Dim result As DialogResult = MessageBox.Show(message, caption, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(message, caption, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
         ' Each selected player is confirmed one at a time. Answering No keeps that player.
         For Each itm As ListViewItem In ListView1.SelectedItems

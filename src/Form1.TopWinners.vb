@@ -28,10 +28,9 @@ Partial Public Class Form1
         If ListView1.Items.Count = 0 Then
             Dim msg1 As String
             Dim caption1 As String
-            Dim response As DialogResult
             msg1 = "No players in the list!"
             caption1 = "Players not found!"
-            response = MessageBox.Show(msg1, caption1, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(msg1, caption1, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Else
             Dim text As String
             If My.Settings.TopNumPlayers = 3 Then
