@@ -1,8 +1,5 @@
 Imports System.IO
 Imports System.Text
-Imports System.Threading
-Imports System.Media
-Imports System.Runtime.InteropServices
 Imports System.Security.Cryptography
 
 Partial Public Class Form1

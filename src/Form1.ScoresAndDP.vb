@@ -1,7 +1,4 @@
-Imports System.IO
-Imports System.Runtime.InteropServices
 Imports System.Text
-Imports System.Threading
 
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form

@@ -1,8 +1,4 @@
-Imports System.Threading
 Imports System.IO
-Imports System.IO.Ports
-Imports Microsoft
-Imports System.Runtime.InteropServices
 
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form

@@ -1,9 +1,3 @@
-Imports System.Drawing.Drawing2D
-Imports System.Threading
-Imports System.Drawing.Printing
-Imports System.Runtime.InteropServices
-
-
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 

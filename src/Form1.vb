@@ -1,6 +1,3 @@
-Imports VB = Microsoft.VisualBasic
-Imports System.Random
-Imports System.Math
 Imports System.Threading
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
