@@ -3,10 +3,6 @@ Imports System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region "My Variables"
-
-#End Region
-
     Private Sub btnListGoldPegs_MouseClick(sender As Object, e As MouseEventArgs) Handles btnListGoldPegs.MouseClick
         ' Get what the user currently has inputted in the "Talk Delay" from the Settings file
         TalkDelay = My.Settings.TalkDelay

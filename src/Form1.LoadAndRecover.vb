@@ -3,11 +3,6 @@ Imports System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region " Designer Variables "
-
-
-#End Region
-
 #Region " Load, Close Form1 "
 
 

@@ -1,9 +1,6 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region "Sort Top declarations for form1"
-#End Region
-
 #Region "Sort List by most correct and rank scores"
 
 
