@@ -647,23 +647,14 @@ Partial Public Class Form1
                         ' row in the copy lv whose points column holds it.
                         arr.Sort()
                         arr.Reverse()
-                        Dim counter As Integer = 0
-                        Dim currentNum As Integer = 0
                         Dim Results As New List(Of String)
                         For i = 0 To arr.Count - 1
                             Dim item As ListViewItem = FindScoreRow(lv, 1, arr(i))
                             ' The matched row is removed so players with the same score are each
                             ' spoken once, rather than the first one repeatedly.
                             lv.Items.RemoveAt(item.Index)
-                            If counter = 0 Or currentNum <> CInt(arr(i)) Then
-                                currentNum = CInt(arr(i))
-                                counter += 1
-                            End If
-                            ' The first score sets counter to 1, so every entry is kept, an
-                            ' all-zero list included.
-                            If counter > 0 Then
-                                Results.Add(item.SubItems(0).Text & " = " & item.SubItems(1).Text)
-                            End If
+                            ' Every entry is kept, an all-zero list included.
+                            Results.Add(item.SubItems(0).Text & " = " & item.SubItems(1).Text)
                         Next
                         For Each r As String In Results
                             ' The text after "=" is the score that keys dict.
@@ -683,7 +674,7 @@ Partial Public Class Form1
                         strDialog = "** End of List **"
                         DapiSpeak(strDialog, 5000)
                         Delay(TalkDelay)
-                        ' Counts every line read from the file, including any not spoken above.
+                        ' Counts every line read from the file.
                         NumPlayers = arr.Count
                         strDialog = "Number of Monthly Players is " & NumPlayers
                         DapiSpeak(strDialog, 5000)
